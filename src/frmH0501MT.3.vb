@@ -260,14 +260,14 @@ Partial Public Class frmH0501MT
 
                             ' On a wrong password or unknown operator, the master search is opened
                             ' with the ESC result code -14.
-                            Call fnc検索ByMasterGet(lngReturn, vbNullString)
+                            Call fnc検索ByMasterGet(lngReturn, Nothing)
                         End If
                     End If
                 End If
             Else
                 CntHP.mcntHP_NAME(9) = modMessage.gstrMsg担当者未登録
                 mblnERR_On = True   '復活：
-                Call fnc検索ByMasterGet(lngReturn, vbNullString)
+                Call fnc検索ByMasterGet(lngReturn, Nothing)
             End If
         End If
         CntHP.mcntHP_Disp()
