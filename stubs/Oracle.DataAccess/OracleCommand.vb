@@ -47,12 +47,27 @@ Namespace Oracle.DataAccess.Client
             Return Prepare().ExecuteScalar()
         End Function
 
-        ''' <summary>Fills the given table with the rows of the query (its columns are kept where they exist).</summary>
+        ''' <summary>Fills the table with the rows of the query: a table without columns takes the
+        ''' query's columns; one with columns takes the values in column order (a row with the key
+        ''' of an existing row replaces it). Returns the number of rows read.</summary>
         Public Function Fill(dtb As DataTable) As Integer
             Using rdr = Prepare().ExecuteReader()
-                Dim intCount As Integer = dtb.Rows.Count
-                dtb.Load(rdr, LoadOption.OverwriteChanges)
-                Return dtb.Rows.Count - intCount
+                If dtb.Columns.Count = 0 Then
+                    dtb.Load(rdr)
+                    Return dtb.Rows.Count
+                End If
+                Dim intCount As Integer = 0
+                dtb.BeginLoadData()
+                While rdr.Read()
+                    Dim values(dtb.Columns.Count - 1) As Object
+                    For i = 0 To Math.Min(values.Length, rdr.FieldCount) - 1
+                        values(i) = rdr.GetValue(i)
+                    Next
+                    dtb.LoadDataRow(values, True)
+                    intCount += 1
+                End While
+                dtb.EndLoadData()
+                Return intCount
             End Using
         End Function
 

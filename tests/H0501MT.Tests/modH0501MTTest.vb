@@ -25,4 +25,12 @@ Public Class modH0501MTTest
         End With
     End Sub
 
+    <Fact>
+    Public Sub Get返品元伝票日付_返品の元伝票日付を返す()
+        TestDb.Open()
+
+        Assert.Equal(20261201, Get返品元伝票日付(20261205, 2))
+        Assert.Equal(0, Get返品元伝票日付(20261201, 1))
+    End Sub
+
 End Class
