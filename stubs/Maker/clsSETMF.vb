@@ -29,8 +29,25 @@ Namespace clsSETMF
         Public mintTenpo As Integer
         Public mlngCd As Long
 
+        ''' <summary>Reads the components of the set mintKaisya/mintTenpo/mlngCd into
+        ''' mudtSETMF(1..n); returns n.</summary>
         Public Function fncGetAll() As Integer
-            Throw New NotImplementedException()
+            Dim dtb = DB.Table(mcnnMate, "SELECT * FROM SETMF WHERE KAISYA = :KAISYA AND TENPO = :TENPO AND CD = :CD ORDER BY GYO",
+                               "KAISYA", mintKaisya, "TENPO", mintTenpo, "CD", mlngCd)
+            ReDim mudtSETMF(dtb.Rows.Count)
+            For i = 1 To dtb.Rows.Count
+                Dim row = dtb.Rows(i - 1)
+                With mudtSETMF(i)
+                    .mintGYO = DB.Int(row("GYO"))
+                    .mlngJAN = DB.Lng(row("JAN"))
+                    .mdecKOSU = DB.Dec(row("KOSU"))
+                    .mdecDKIN = DB.Dec(row("DKIN"))
+                    .mdecDKINS = DB.Dec(row("DKINS"))
+                    .mdecUKIN = DB.Dec(row("UKIN"))
+                    .mdecUKINS = DB.Dec(row("UKINS"))
+                End With
+            Next
+            Return dtb.Rows.Count
         End Function
     End Class
 End Namespace

@@ -1,14 +1,15 @@
-' Stand-in for the maker's clsSYSTM library: the system master (SYSTM) and the name-list keys.
+' Stand-in for the maker's clsSYSTM library: the system master (SYSTM) and the keys of the name
+' lists (その他名 MAIN codes).
 Imports Oracle.DataAccess.Client
 
 Namespace clsSYSTM
     Public Enum enmSystemKey
-        相手先 = 1
-        Tender = 2
-        支払区分 = 3
-        支払回数 = 4
-        運送会社 = 5
-        単位 = 6
+        相手先 = 20
+        Tender = 21
+        支払区分 = 22
+        支払回数 = 23
+        運送会社 = 24
+        単位 = 25
     End Enum
 
     Public Class mclsSYSTM
@@ -29,11 +30,25 @@ Namespace clsSYSTM
         Public mobjcommDB As clsCommDB.mclsCommDB
 
         Public Sub subシステム_Clear_All()
-            Throw New NotImplementedException()
+            ReDim mudtSYSTM(0)
         End Sub
 
+        ''' <summary>Reads the system master of the company mudtSYSTM(0).mintKAISYA.</summary>
         Public Function fncシステム_get() As Boolean
-            Throw New NotImplementedException()
+            Dim dtb = DB.Table(mcnnMate, "SELECT * FROM SYSTM WHERE KAISYA = :KAISYA", "KAISYA", mudtSYSTM(0).mintKAISYA)
+            If dtb.Rows.Count = 0 Then Return False
+            Dim row = dtb.Rows(0)
+            With mudtSYSTM(0)
+                .mintHASU = DB.Int(row("HASU"))
+                .mintURDENGYO = DB.Int(row("URDENGYO"))
+                .mintURILOCK = DB.Int(row("URILOCK"))
+                .mstrNM = DB.Str(row("NM"))
+                .mstrTEL = DB.Str(row("TEL"))
+                .mstrZIPCD = DB.Str(row("ZIPCD"))
+                .mstrADDR1 = DB.Str(row("ADDR1"))
+                .mstrADDR2 = DB.Str(row("ADDR2"))
+            End With
+            Return True
         End Function
     End Class
 End Namespace

@@ -13,12 +13,18 @@ Namespace clsTAXMF
         Public mcnnMate As OracleConnection
         Public mobjcommDB As clsCommDB.mclsCommDB
 
+        ''' <summary>The tax of the number valid on the date (yyyymmdd); Nothing when there is none.</summary>
         Public Function GetTaxInfo(intTaxNo As Integer, intDate As Integer) As TaxInfo
-            Throw New NotImplementedException()
+            Return GetTaxInfoList(intDate).Find(Function(t) t.CD = intTaxNo)
         End Function
 
+        ''' <summary>Every tax valid on the date (yyyymmdd).</summary>
         Public Function GetTaxInfoList(intDate As Integer) As List(Of TaxInfo)
-            Throw New NotImplementedException()
+            Dim lst As New List(Of TaxInfo)
+            For Each row As DataRow In DB.Table(mcnnMate, "SELECT * FROM TAXMF WHERE :DDATE BETWEEN STRDATE AND ENDDATE ORDER BY CD", "DDATE", intDate).Rows
+                lst.Add(New TaxInfo With {.CD = DB.Int(row("CD")), .RITU = DB.Dec(row("RITU")), .SETUMEI = DB.Str(row("SETUMEI")), .REC_MARK = DB.Str(row("REC_MARK"))})
+            Next
+            Return lst
         End Function
     End Class
 End Namespace

@@ -7,8 +7,9 @@ Namespace clsTENPO
         Public mobjcommDB As clsCommDB.mclsCommDB
         Public mintKAISYA As Integer
 
+        ''' <summary>Fills the code and name of every store.</summary>
         Public Function fncSQL_DataTable_Index_Get(ByRef dtb As DataTable) As Integer
-            Throw New NotImplementedException()
+            Return DB.Fill(mcnnMate, dtb, "SELECT CD, NM FROM TENPO WHERE KAISYA = :KAISYA AND DELDATE = 0 ORDER BY CD", "KAISYA", mintKAISYA)
         End Function
     End Class
 End Namespace

@@ -1,4 +1,5 @@
 ' Stand-in for the maker's clsURTZ library: the sales slips (header rows URTZT, detail rows URTZM).
+Imports System.Text.RegularExpressions
 Imports Oracle.DataAccess.Client
 
 Namespace clsURTZ
@@ -117,32 +118,169 @@ Namespace clsURTZ
         Public mintT_udt_Max As Integer
         Public mintM_Raed_Max As Integer
 
+        Private Const C_KEY As String = "KAISYA = :KAISYA AND S_DATE = :S_DATE AND TENPO = :TENPO AND REGNO = :REGNO AND KUBN = :KUBN" &
+                                        " AND KYAKU = :KYAKU AND DDATE = :DDATE AND DENP = :DENP AND DELDATE = 0"
+
+        ''' <summary>The slip key as parameters (name, value, ...).</summary>
+        Private Function fncKey() As List(Of Object)
+            With mudtKey
+                Return New List(Of Object) From {"KAISYA", mintKaisya, "S_DATE", .intS_DATE, "TENPO", .intTENPO, "REGNO", .intREGNO,
+                    "KUBN", .intKUBN, "KYAKU", .lngKYAKU, "DDATE", .intDDATE, "DENP", .intDENP}
+            End With
+        End Function
+
+        ''' <summary>The column of a structure field: its name without the type prefix (the sale
+        ''' totals decURKEN and decURKES are the columns URKEI and URKEIS); Nothing for the fields
+        ''' that are not stored.</summary>
+        Private Shared Function fncColumn(fld As Reflection.FieldInfo) As String
+            Select Case fld.Name
+                Case "decURKEN" : Return "URKEI"
+                Case "decURKES" : Return "URKEIS"
+                Case "intchkDelete", "lngJan_Old", "decZKOSU_Old", "decZDKEI_Old", "decZUKEI_Old" : Return Nothing
+            End Select
+            Return Regex.Replace(fld.Name, "^(int|lng|dec|str)", "", RegexOptions.IgnoreCase).ToUpperInvariant()
+        End Function
+
+        ''' <summary>Inserts one row of the slip into the table, its values taken from the structure.</summary>
+        Private Sub subInsertRow(strTable As String, udt As Object, intGYO As Integer, intBGYO As Integer)
+            Dim prms = fncKey()
+            prms.AddRange({"CCD", mudtKey.lngCCD, "TNMTNO", mintTNMTNO, "PGMID", mstrPGMID})
+            For Each fld In udt.GetType().GetFields()
+                Dim strCol As String = fncColumn(fld)
+                If strCol Is Nothing OrElse strCol = "GYO" OrElse strCol = "BGYO" Then Continue For
+                prms.AddRange({strCol, If(fld.GetValue(udt), "")})
+            Next
+            prms.AddRange({"GYO", intGYO})
+            If intBGYO >= 0 Then prms.AddRange({"BGYO", intBGYO})
+            Dim cols As New List(Of String)
+            For i = 0 To prms.Count - 1 Step 2
+                cols.Add(CStr(prms(i)))
+            Next
+            Using cmd = DB.Command(mcnnMate, "INSERT INTO " & strTable & " (" & String.Join(", ", cols) & ") VALUES (:" & String.Join(", :", cols) & ")", prms.ToArray())
+                cmd.ExecuteNonQuery()
+            End Using
+        End Sub
+
+        ''' <summary>Writes the lines (mudtM, without deleted and empty ones), the set components
+        ''' (mudtMB, under their set line) and the total rows (mudtT) of the slip mudtKey.</summary>
+        Private Sub subInsert()
+            Dim dicGYO As New Dictionary(Of Integer, Integer)
+            For i = 1 To mintM_udt_Max
+                Dim udtM As Data_M = mudtM(i)
+                If udtM.intchkDelete = 1 OrElse (udtM.lngJAN = 0 AndAlso udtM.intBUMON = 0) Then Continue For
+                dicGYO(udtM.intLine) = dicGYO.Count + 1
+                subInsertRow("URTZM", udtM, dicGYO.Count, 0)
+            Next
+            For i = 1 To mintMB_udt_Max
+                If dicGYO.ContainsKey(mudtMB(i).intLine) Then subInsertRow("URTZM", mudtMB(i), dicGYO(mudtMB(i).intLine), mudtMB(i).intBGYO)
+            Next
+            For i = 1 To mintT_udt_Max
+                subInsertRow("URTZT", mudtT(i), mudtT(i).intGYO, -1)
+            Next
+        End Sub
+
+        ''' <summary>Marks the rows of the slip mudtKey as deleted (DELDATE = today).</summary>
+        Private Sub subDelete()
+            Dim prms = fncKey()
+            prms.AddRange({"DELDATE_NEW", CInt(Today.ToString("yyyyMMdd"))})
+            For Each strTable In {"URTZM", "URTZT"}
+                DB.Execute(mcnnMate, "UPDATE " & strTable & " SET DELDATE = :DELDATE_NEW WHERE " & C_KEY, prms.ToArray())
+            Next
+        End Sub
+
+        ''' <summary>Runs the writes in a transaction (a new one when blnBegin, else the open one) and
+        ''' commits it when blnCommit; rolls back on a failure.</summary>
+        Private Function fncWrite(blnCommit As Boolean, blnBegin As Boolean, ParamArray subs() As Action) As Boolean
+            Try
+                If blnBegin OrElse mtrnOracle Is Nothing Then mtrnOracle = mcnnMate.BeginTransaction()
+                For Each subWrite In subs
+                    subWrite()
+                Next
+                If blnCommit Then mtrnOracle.Commit()
+                Return True
+            Catch ex As Exception
+                mtrnOracle.Rollback()
+                mobjcommDB.psbログ出力ERR(mstrPGMID, "URTZ " & mudtKey.intDENP.ToString(), ex)
+                Return False
+            End Try
+        End Function
+
+        ''' <summary>Writes a new slip. blnCommit False leaves the commit to the caller (mtrnOracle);
+        ''' blnTransaction False writes in the transaction already open.</summary>
         Public Function FncURTZ_Insert_Syori(Optional blnCommit As Boolean = True, Optional blnTransaction As Boolean = True) As Boolean
-            Throw New NotImplementedException()
+            Return fncWrite(blnCommit, blnTransaction, AddressOf subInsert)
         End Function
 
+        ''' <summary>Rewrites the slip mudtKey.</summary>
         Public Function FncURTZ_Update_Syori() As Boolean
-            Throw New NotImplementedException()
+            Return fncWrite(True, True, AddressOf subDelete, AddressOf subInsert)
         End Function
 
+        ''' <summary>Deletes the slip mudtKey. blnCommit False leaves the transaction open.</summary>
         Public Function FncURTZ_Delete_Syori(Optional blnCommit As Boolean = True) As Boolean
-            Throw New NotImplementedException()
+            Return fncWrite(blnCommit, True, AddressOf subDelete)
         End Function
 
+        ''' <summary>The number of live slips with the key mudtKey.</summary>
         Public Function FncURTZ_Check(blnDelete As Boolean) As Integer
-            Throw New NotImplementedException()
+            Return DB.Int(DB.Scalar(mcnnMate, "SELECT COUNT(*) FROM URTZT WHERE DKUBN = 0 AND " & C_KEY, fncKey().ToArray()))
         End Function
 
+        ''' <summary>A structure of the type filled from a row.</summary>
+        Private Shared Function fncToData(Of T)(row As DataRow) As T
+            Dim udt As Object = Activator.CreateInstance(GetType(T))
+            For Each fld In GetType(T).GetFields()
+                Dim strCol As String = fncColumn(fld)
+                If strCol IsNot Nothing AndAlso row.Table.Columns.Contains(strCol) AndAlso Not IsDBNull(row(strCol)) Then
+                    fld.SetValue(udt, Convert.ChangeType(row(strCol), fld.FieldType))
+                End If
+            Next
+            Return DirectCast(udt, T)
+        End Function
+
+        ''' <summary>Reads the slip mudtKey: its lines into mudtM(1..mintM_Raed_Max), its total rows
+        ''' into mudtT(1..n), and the customer code into mudtKey.</summary>
         Public Function FncURTZ_DATA_Get() As Boolean
-            Throw New NotImplementedException()
+            Dim dtbM = DB.Table(mcnnMate, "SELECT * FROM URTZM WHERE BGYO = 0 AND " & C_KEY & " ORDER BY GYO", fncKey().ToArray())
+            Dim dtbT = DB.Table(mcnnMate, "SELECT * FROM URTZT WHERE " & C_KEY & " ORDER BY GYO", fncKey().ToArray())
+            If dtbT.Rows.Count = 0 Then Return False
+            mudtKey.intKAISYA = mintKaisya
+            mudtKey.lngCCD = DB.Lng(dtbT.Rows(0)("CCD"))
+            ReDim mudtM(dtbM.Rows.Count)
+            For i = 1 To dtbM.Rows.Count
+                mudtM(i) = fncToData(Of Data_M)(dtbM.Rows(i - 1))
+            Next
+            ReDim mudtT(dtbT.Rows.Count)
+            For i = 1 To dtbT.Rows.Count
+                mudtT(i) = fncToData(Of Data_T)(dtbT.Rows(i - 1))
+            Next
+            mintM_Raed_Max = dtbM.Rows.Count
+            Return True
         End Function
 
+        ''' <summary>Fills the table with the rows of the query; returns their number, -1 on failure.</summary>
         Public Function FncSQL_DataTable_EXEC(strSQL As String, ByRef dtb As DataTable) As Integer
-            Throw New NotImplementedException()
+            Try
+                Return DB.Fill(mcnnMate, dtb, strSQL)
+            Catch ex As Exception
+                mobjcommDB.psbログ出力ERR(mstrPGMID, strSQL, ex)
+                Return -1
+            End Try
         End Function
 
+        ''' <summary>Marks the slips of this terminal and the store mudtKey.intTENPO, processed in the
+        ''' date range, as printed (no longer waiting: DATA13 of the total row 0).</summary>
         Public Function Update_DENPR(intFrom As Integer, intTo As Integer) As Boolean
-            Throw New NotImplementedException()
+            Try
+                DB.Execute(mcnnMate, "UPDATE URTZT SET DATA13 = 0 WHERE KAISYA = :KAISYA AND TENPO = :TENPO AND TNMTNO = :TNMTNO" &
+                           " AND S_DATE BETWEEN :DATEFROM AND :DATETO AND DKUBN = 0 AND DATA13 = 1 AND DELDATE = 0",
+                           "KAISYA", mintKaisya, "TENPO", mudtKey.intTENPO, "TNMTNO", CInt(mobjcommDB.Xml初期設定.Xml端末),
+                           "DATEFROM", intFrom, "DATETO", intTo)
+                Return True
+            Catch ex As Exception
+                mobjcommDB.psbログ出力ERR(mstrPGMID, "Update_DENPR", ex)
+                Return False
+            End Try
         End Function
     End Class
 End Namespace

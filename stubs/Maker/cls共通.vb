@@ -1,12 +1,25 @@
 ' Stand-in for the maker's cls共通 library: tax arithmetic, JAN check digits and the staff password.
 Namespace cls共通
     Public Class mclsTAX
-        Public Function GetPriceWithTax(decPrice As Decimal, decRate As Decimal, intX As Integer, intHasu As Integer) As Decimal
-            Throw New NotImplementedException()
+        ''' <summary>The tax on an amount, rounded to the yen by the rounding code
+        ''' (0 切り捨て, 1 四捨五入, 2 切り上げ; towards or away from zero for a negative amount).</summary>
+        Private Shared Function fncTax(decBase As Decimal, decRate As Decimal, decDivisor As Decimal, intHasu As Integer) As Decimal
+            Dim decTax As Decimal = decBase * decRate / decDivisor
+            Select Case intHasu
+                Case 1 : Return Math.Round(decTax, MidpointRounding.AwayFromZero)
+                Case 2 : Return Math.Sign(decTax) * Math.Ceiling(Math.Abs(decTax))
+                Case Else : Return Math.Truncate(decTax)
+            End Select
         End Function
 
+        ''' <summary>The tax-included price of a tax-excluded one (decRate in percent).</summary>
+        Public Function GetPriceWithTax(decPrice As Decimal, decRate As Decimal, intX As Integer, intHasu As Integer) As Decimal
+            Return decPrice + fncTax(decPrice, decRate, 100D, intHasu)
+        End Function
+
+        ''' <summary>The tax-excluded price of a tax-included one (decRate in percent).</summary>
         Public Function GetPriceWithoutTax(decPrice As Decimal, decRate As Decimal, intX As Integer, intHasu As Integer) As Decimal
-            Throw New NotImplementedException()
+            Return decPrice - fncTax(decPrice, decRate, 100D + decRate, intHasu)
         End Function
     End Class
 
@@ -22,8 +35,16 @@ Namespace cls共通
         Public mlngInJAN As Long
         Public mlngOutJAN As Long
 
+        ''' <summary>Appends the check digit to the 12-digit code mlngInJAN: mlngOutJAN.</summary>
         Public Function fncＪＡＮ_Chk_Add() As Boolean
-            Throw New NotImplementedException()
+            If mlngInJAN < 0 OrElse mlngInJAN > 999999999999L Then Return False
+            Dim strJAN As String = mlngInJAN.ToString("000000000000")
+            Dim intSum As Integer = 0
+            For i = 0 To 11
+                intSum += (AscW(strJAN(i)) - AscW("0"c)) * If(i Mod 2 = 0, 1, 3)
+            Next
+            mlngOutJAN = mlngInJAN * 10 + (10 - intSum Mod 10) Mod 10
+            Return True
         End Function
     End Class
 End Namespace
