@@ -12,6 +12,8 @@ Namespace clsKMF
             Public mintTNMTNO As Integer
             Public mstrPGMID As String
             Public mdecURIZAN As Decimal
+            Public mdecNBRITU As Decimal
+            Public mstrBIKO As String
         End Structure
 
         ''' <summary>The slot of mbln有効 that marks the receivable balance (URIZAN) as changed.</summary>
@@ -37,6 +39,8 @@ Namespace clsKMF
                 .mstrNM = DB.Str(row("NM"))
                 .mintTAXCOMP = DB.Int(row("TAXCOMP"))
                 .mdecURIZAN = DB.Dec(row("URIZAN"))
+                .mdecNBRITU = DB.Dec(row("NBRITU"))
+                .mstrBIKO = DB.Str(row("BIKO"))
             End With
             Return True
         End Function

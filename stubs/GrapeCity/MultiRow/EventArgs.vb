@@ -30,7 +30,18 @@ Namespace GrapeCity.Win.MultiRow
         Public ReadOnly Property Control As Control
     End Class
 
+    ''' <summary>The editor of a numeric cell; its short-cut keys (Enter) go to the grid.</summary>
     Public Class NumericUpDownEditingControl
         Inherits NumericUpDown
+
+        Private ReadOnly mobjGrid As GcMultiRow
+
+        Friend Sub New(grid As GcMultiRow)
+            mobjGrid = grid
+        End Sub
+
+        Protected Overrides Function ProcessDialogKey(keyData As Keys) As Boolean
+            Return mobjGrid.fncShortcut(keyData) OrElse MyBase.ProcessDialogKey(keyData)
+        End Function
     End Class
 End Namespace
