@@ -26,9 +26,41 @@ Namespace cls共通
     Public Class mcls4Out5in
     End Class
 
+    ''' <summary>The staff password input; the number typed is mintPassWord (0 when cancelled).</summary>
     Public Class mFrmPassWord
         Inherits Form
         Public mintPassWord As Integer
+
+        Private ReadOnly mtxtPassWord As New TextBox With {.UseSystemPasswordChar = True, .Location = New Point(12, 36), .Width = 200}
+
+        Public Sub New()
+            Text = "担当者パスワード"
+            ClientSize = New Size(224, 72)
+            StartPosition = FormStartPosition.CenterParent
+            FormBorderStyle = FormBorderStyle.FixedDialog
+            MinimizeBox = False
+            MaximizeBox = False
+            KeyPreview = True
+            Controls.Add(New Label With {.Text = "パスワードを入力してください", .Location = New Point(12, 10), .AutoSize = True})
+            Controls.Add(mtxtPassWord)
+        End Sub
+
+        Protected Overrides Sub OnVisibleChanged(e As EventArgs)
+            MyBase.OnVisibleChanged(e)
+            If Visible Then mtxtPassWord.Text = ""
+        End Sub
+
+        Protected Overrides Sub OnKeyDown(e As KeyEventArgs)
+            MyBase.OnKeyDown(e)
+            If e.KeyCode = Keys.Enter Then
+                e.SuppressKeyPress = True
+                If Not Integer.TryParse(mtxtPassWord.Text, mintPassWord) Then mintPassWord = 0
+                DialogResult = DialogResult.OK
+            ElseIf e.KeyCode = Keys.Escape Then
+                mintPassWord = 0
+                DialogResult = DialogResult.Cancel
+            End If
+        End Sub
     End Class
 
     Public Class mClsＪＡＮ管理
