@@ -261,6 +261,7 @@ Namespace clsURTZ
         ''' <summary>Fills the table with the rows of the query; returns their number, -1 on failure.</summary>
         Public Function FncSQL_DataTable_EXEC(strSQL As String, ByRef dtb As DataTable) As Integer
             Try
+                dtb.Rows.Clear()
                 Return DB.Fill(mcnnMate, dtb, strSQL)
             Catch ex As Exception
                 mobjcommDB.psbログ出力ERR(mstrPGMID, strSQL, ex)

@@ -1,5 +1,6 @@
-' Stand-in for GrapeCity ActiveReports: SectionReport, the printer of a document, and the Print
-' extension.
+' Stand-in for GrapeCity ActiveReports: SectionReport (Run lays the sections out over the data into
+' the pages of Document), the printer of a document, and the Print extension.
+Imports System.Drawing.Printing
 Imports System.Runtime.CompilerServices
 Imports GrapeCity.ActiveReports.Document
 Imports GrapeCity.ActiveReports.SectionReportModel
@@ -19,6 +20,7 @@ Namespace GrapeCity.ActiveReports
         Public Event DataInitialize As EventHandler
         Public Event FetchData As FetchEventHandler
 
+        ''' <summary>A DataTable: one Detail a row.</summary>
         Public Property DataSource As Object
         Public Property Document As New SectionDocument
         Public Property PageSettings As New Document.Section.PageSettings
@@ -28,8 +30,24 @@ Namespace GrapeCity.ActiveReports
         Public ReadOnly Property Sections As New SectionCollection
         Public ReadOnly Property StyleSheet As New List(Of DDCssLib.StyleSheetRule)
 
+        ''' <summary>Runs the report: DataInitialize, then FetchData for each row until EOF, each
+        ''' row laid out with its group header and footer, page header and footer.</summary>
         Public Sub Run()
-            Throw New NotImplementedException()
+            RaiseEvent DataInitialize(Me, EventArgs.Empty)
+            Dim objLayout As New ReportLayout(Me)
+            Dim dtb As DataTable = TryCast(DataSource, DataTable)
+            Dim i As Integer = 0
+            Do
+                Dim args As New FetchEventArgs
+                If dtb IsNot Nothing Then
+                    If i >= dtb.Rows.Count Then Exit Do
+                End If
+                RaiseEvent FetchData(Me, args)
+                If args.EOF Then Exit Do
+                objLayout.AddRow(i)
+                i += 1
+            Loop
+            objLayout.Finish()
         End Sub
 
         Public Sub BeginInit() Implements System.ComponentModel.ISupportInitialize.BeginInit
@@ -39,8 +57,12 @@ Namespace GrapeCity.ActiveReports
         End Sub
     End Class
 
+    ''' <summary>The printer of a document: a PrintDocument that prints its pages.</summary>
     Public Class Printer
-        Inherits System.Drawing.Printing.PrintDocument
+        Inherits PrintDocument
+
+        Friend Document As SectionDocument
+        Private mintPage As Integer
 
         Public Property Landscape As Boolean
             Get
@@ -59,17 +81,44 @@ Namespace GrapeCity.ActiveReports
                 PrinterSettings.PrinterName = value
             End Set
         End Property
+
+        Protected Overrides Sub OnBeginPrint(e As PrintEventArgs)
+            MyBase.OnBeginPrint(e)
+            mintPage = If(PrinterSettings.PrintRange = PrintRange.SomePages, Math.Max(1, PrinterSettings.FromPage), 1) - 1
+        End Sub
+
+        Protected Overrides Sub OnPrintPage(e As PrintPageEventArgs)
+            MyBase.OnPrintPage(e)
+            Dim intLast As Integer = Document.Pages.Count - 1
+            If PrinterSettings.PrintRange = PrintRange.SomePages Then intLast = Math.Min(intLast, PrinterSettings.ToPage - 1)
+            If mintPage <= intLast Then
+                e.Graphics.PageUnit = GraphicsUnit.Point
+                Document.Pages(mintPage).Draw(e.Graphics, 72)
+            End If
+            mintPage += 1
+            e.HasMorePages = mintPage <= intLast
+        End Sub
     End Class
 
     Public Module PrintExtension
+        ''' <summary>Prints the document's pages (after the print dialog when showPrintDialog).</summary>
         <Extension()>
         Public Function Print(document As SectionDocument, showPrintDialog As Boolean, showPrintProgressDialog As Boolean, usePrintingThread As Boolean) As Boolean
-            Throw New NotImplementedException()
+            document.Printer.Document = document
+            If showPrintDialog Then
+                Using dlg As New PrintDialog With {.Document = document.Printer, .AllowSomePages = True}
+                    If dlg.ShowDialog() <> DialogResult.OK Then Return False
+                End Using
+            End If
+            If document.Pages.Count = 0 Then Return False
+            document.Printer.Print()
+            Return True
         End Function
     End Module
 End Namespace
 
 Namespace DDCssLib
+    ''' <summary>A named style of the report's style sheet.</summary>
     Public Class StyleSheetRule
         Public Sub New(cssText As String, name As String, Optional parentName As String = Nothing)
             Me.CssText = cssText
