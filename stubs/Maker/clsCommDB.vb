@@ -72,7 +72,7 @@ Namespace clsCommDB
                 Using sr As New StreamReader(Xmlファイル)
                     Xml初期設定 = DirectCast(New XmlSerializer(GetType(Xml初期設定Data)).Deserialize(sr), Xml初期設定Data)
                 End Using
-                mcnnMate.ConnectionString = Xml初期設定.Xmlオラクル
+                If mcnnMate.State = ConnectionState.Closed Then mcnnMate.ConnectionString = Xml初期設定.Xmlオラクル
                 Return True
             Catch ex As Exception
                 psbログ出力ERR(mstrPGMID, Xmlファイル, ex)
@@ -160,7 +160,7 @@ Namespace clsCommDB
                 cmd.Fill(dtb)
             End Using
             For Each row As DataRow In dtb.Rows
-                Dim obj As Object = Activator.CreateInstance(GetType(T))
+                Dim obj As ValueType = DirectCast(Activator.CreateInstance(GetType(T)), ValueType)
                 For Each fld In GetType(T).GetFields()
                     Dim strName As String = Regex.Replace(fld.Name, "^m?(dec|int|lng|str|bln)(?=[A-Z])", "")
                     For Each col As DataColumn In dtb.Columns
@@ -170,7 +170,7 @@ Namespace clsCommDB
                         End If
                     Next
                 Next
-                lst.Add(DirectCast(obj, T))
+                lst.Add(DirectCast(CObj(obj), T))
             Next
             Return lst
         End Function

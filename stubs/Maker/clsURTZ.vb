@@ -228,14 +228,14 @@ Namespace clsURTZ
 
         ''' <summary>A structure of the type filled from a row.</summary>
         Private Shared Function fncToData(Of T)(row As DataRow) As T
-            Dim udt As Object = Activator.CreateInstance(GetType(T))
+            Dim udt As ValueType = DirectCast(Activator.CreateInstance(GetType(T)), ValueType)
             For Each fld In GetType(T).GetFields()
                 Dim strCol As String = fncColumn(fld)
                 If strCol IsNot Nothing AndAlso row.Table.Columns.Contains(strCol) AndAlso Not IsDBNull(row(strCol)) Then
                     fld.SetValue(udt, Convert.ChangeType(row(strCol), fld.FieldType))
                 End If
             Next
-            Return DirectCast(udt, T)
+            Return DirectCast(CObj(udt), T)
         End Function
 
         ''' <summary>Reads the slip mudtKey: its lines into mudtM(1..mintM_Raed_Max), its total rows

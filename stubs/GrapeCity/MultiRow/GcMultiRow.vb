@@ -181,6 +181,9 @@ Namespace GrapeCity.Win.MultiRow
                 .Maximum = cel.Maximum
                 .TextAlign = If(cel.Style.TextAlign = MultiRowContentAlignment.MiddleRight, HorizontalAlignment.Right, HorizontalAlignment.Left)
                 .Bounds = fncCellBounds(mintCurrentRow, cel)
+                Dim decValue As Decimal
+                Decimal.TryParse(Convert.ToString(cel.Value), decValue)
+                .Value = Math.Max(.Minimum, Math.Min(.Maximum, decValue))
                 .Text = cel.DisplayText
                 .Visible = True
             End With

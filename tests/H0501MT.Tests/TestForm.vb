@@ -1,0 +1,60 @@
+Imports System.Reflection
+Imports GrapeCity.Win.MultiRow
+Imports Xunit
+
+''' <summary>
+''' Starts the sales-slip screen on the test database the way the program does (Load and Shown),
+''' and drives it as a user would: header fields, Enter at the slip number, typing in the grid's
+''' cells, the function keys.
+''' </summary>
+Friend Module TestForm
+
+    Friend Function Open() As frmH0501MT
+        TestDb.Open()
+        Dim frm As New frmH0501MT(gobjCommDB)
+        frm.Show()
+        Application.DoEvents()
+        Return frm
+    End Function
+
+    ''' <summary>Calls a private member of the form.</summary>
+    Friend Function Run(frm As frmH0501MT, strName As String, ParamArray args() As Object) As Object
+        Dim mi = GetType(frmH0501MT).GetMethods(BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).
+            First(Function(m) m.Name = strName AndAlso m.GetParameters().Length = args.Length)
+        Return mi.Invoke(frm, args)
+    End Function
+
+    ''' <summary>Fills the header and presses Enter at the slip number.</summary>
+    Friend Sub Header(frm As frmH0501MT, intKubn As Integer, intTenpo As Integer, lngCCD As Long, intDDate As Integer, intDenp As Integer)
+        frm.cboKUBUN.SelectedIndex = intKubn - 1
+        frm.txtTenpo.Text = intTenpo.ToString()
+        frm.txt顧客.Text = lngCCD.ToString()
+        frm.txtDDate.Text = Format(intDDate, "0000/00/00")
+        frm.txtDenp.Text = intDenp.ToString()
+        Run(frm, "txtDenp_KeyDown", frm.txtDenp, New KeyEventArgs(Keys.Enter))
+    End Sub
+
+    ''' <summary>Types the text in the cell and presses Enter.</summary>
+    Friend Sub Cell(frm As frmH0501MT, intRow As Integer, strCell As String, strText As String)
+        frm.mrsMeisai.CurrentCellPosition = New CellPosition(intRow, strCell)
+        Assert.NotNull(frm.mrsMeisai.EditingControl)
+        frm.mrsMeisai.EditingControl.Text = strText
+        SelectionActions.MoveToNextCell.Execute(frm.mrsMeisai)
+    End Sub
+
+    ''' <summary>Presses the function key (13-24: with Shift).</summary>
+    Friend Sub Key(frm As frmH0501MT, intKey As Integer)
+        frm.CntFP.cntFkey_Down_Chk(intKey)
+        Application.DoEvents()
+    End Sub
+
+    Friend Function Query(strSQL As String) As DataTable
+        Dim dtb As New DataTable
+        Using cmd = gobjCommDB.mcnnMate.CreateCommand()
+            cmd.CommandText = strSQL
+            cmd.Fill(dtb)
+        End Using
+        Return dtb
+    End Function
+
+End Module
