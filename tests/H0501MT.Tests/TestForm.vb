@@ -48,6 +48,25 @@ Friend Module TestForm
         Application.DoEvents()
     End Sub
 
+    ''' <summary>Runs the action, answering each message box it shows with the result; returns
+    ''' their texts.</summary>
+    Friend Function Messages(act As Action, Optional result As DialogResult = DialogResult.OK) As List(Of String)
+        Dim lst As New List(Of String)
+        Using tmr As New Timer With {.Interval = 50}
+            AddHandler tmr.Tick, Sub()
+                                     For Each f In Application.OpenForms.Cast(Of Form)().ToList()
+                                         If f.GetType().Name = "MessageBoxForm" AndAlso f.Visible Then
+                                             lst.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)))
+                                             f.DialogResult = result
+                                         End If
+                                     Next
+                                 End Sub
+            tmr.Start()
+            act()
+        End Using
+        Return lst
+    End Function
+
     Friend Function Query(strSQL As String) As DataTable
         Dim dtb As New DataTable
         Using cmd = gobjCommDB.mcnnMate.CreateCommand()

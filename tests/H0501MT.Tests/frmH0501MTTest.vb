@@ -41,4 +41,133 @@ Public Class frmH0501MTTest
         Assert.Equal(833D, CDec(dtbT.Rows(1)("DATA1")))
     End Sub
 
+    <Fact>
+    Public Sub 明細_数量の入力で行と合計を計算し数量0は入力を続ける()
+        TestForm.Header(frm, 1, 1, 0, 20261210, 502)
+        TestForm.Cell(frm, 0, "JAN", "4901234567931")
+        TestForm.Cell(frm, 0, "KOSU", "4")
+
+        Assert.Equal(4D, gudtMeisai(1).decKOSU)
+        Assert.Equal("1,200", frm.mrsMeisai(0, "URKEI").DisplayText)
+        Assert.Equal("4", frm.lblTkosu.Text)
+        Assert.Equal("1,320", frm.lblTotal.Text)          ' 300 x 4 and 10% tax
+
+        TestForm.Cell(frm, 0, "KOSU", "0")                ' a line's quantity may not be 0
+
+        Assert.Equal("KOSU", frm.mrsMeisai.CurrentCell.Name)
+        Assert.NotNull(frm.mrsMeisai.EditingControl)
+        Assert.Equal(4D, gudtMeisai(1).decKOSU)
+    End Sub
+
+    <Fact>
+    Public Sub 変更_読み込んだ伝票の数量を変えて更新する()
+        TestForm.Key(frm, 7)
+        Assert.Equal(処理Mode.変更, genmMode)
+        frm.txtRegi.Text = "1"
+        TestForm.Header(frm, 1, 1, 1001, 20261201, 1)
+        Assert.Equal(4, frm.mrsMeisai.RowCount)             ' the slip's three lines and an empty one
+        Assert.Equal("りんごジュース", frm.mrsMeisai(0, "JAN_NM").Value)
+
+        TestForm.Cell(frm, 0, "KOSU", "5")
+        TestForm.Key(frm, 12)
+
+        Dim dtbM = TestForm.Query("SELECT JAN, KOSU FROM URTZM WHERE DENP = 1 AND DDATE = 20261201 AND DELDATE = 0 ORDER BY GYO")
+        Assert.Equal(3, dtbM.Rows.Count)
+        Assert.Equal(5D, CDec(dtbM.Rows(0)("KOSU")))
+        Assert.Equal(2D, CDec(dtbM.Rows(1)("KOSU")))
+        Assert.Equal(3, TestForm.Query("SELECT * FROM URTZM WHERE DENP = 1 AND DDATE = 20261201 AND DELDATE > 0").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub 削除_読み込んだ返品伝票を削除する()
+        TestForm.Key(frm, 8)
+        Assert.Equal(処理Mode.削除, genmMode)
+        frm.txtRegi.Text = "1"
+        TestForm.Header(frm, 2, 1, 1002, 20261206, 3)
+        Assert.Equal("2026/12/02", frm.txt返品元伝票日付.Text)
+
+        TestForm.Key(frm, 12)
+
+        Assert.Equal(0, TestForm.Query("SELECT * FROM URTZT WHERE DENP = 3 AND DDATE = 20261206 AND DELDATE = 0").Rows.Count)
+        Assert.Equal(0, TestForm.Query("SELECT * FROM URTZM WHERE DENP = 3 AND DDATE = 20261206 AND DELDATE = 0").Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub 税変換_行の税率を第二税率に切り替える()
+        TestForm.Header(frm, 1, 1, 0, 20261210, 503)
+        TestForm.Cell(frm, 0, "JAN", "4901234567894")
+        Assert.Equal("外8%", frm.mrsMeisai(0, "TAX").Value)
+        Assert.Equal("16", frm.lblTtax.Text)
+
+        frm.mrsMeisai.CurrentCellPosition = New GrapeCity.Win.MultiRow.CellPosition(0, "KOSU")
+        TestForm.Key(frm, 10)
+
+        Assert.Equal("外10%", frm.mrsMeisai(0, "TAX").Value)
+        Assert.Equal(10D, gudtMeisai(1).decTAXRATE)
+        Assert.Equal(1, gudtMeisai(1).intTAXSWITCHFLAG)
+        Assert.Equal("20", frm.lblTtax.Text)
+    End Sub
+
+    <Fact>
+    Public Sub 登録後_売掛残と顧客別売上数とH0161MTへの引渡し()
+        gintFunc12 = 3                                     ' 全売掛
+        gobjToH0161MT.Use = 1
+        TestForm.Header(frm, 1, 1, 1001, 20261210, 504)
+        TestForm.Cell(frm, 0, "JAN", "4901234567931")
+        TestForm.Cell(frm, 0, "KOSU", "2")
+
+        TestForm.Key(frm, 12)
+
+        Assert.Equal(627D, CDec(TestForm.Query("SELECT URIZAN FROM KMF WHERE CCD = 1001").Rows(0)(0)))   ' 300 less 5%, x 2, and tax
+        Assert.Equal(2D, CDec(TestForm.Query("SELECT VALUE1 FROM KMFSUB WHERE KYAKU = 1 AND JAN = 4901234567931").Rows(0)(0)))
+        Dim strLog As String = IO.File.ReadAllText(IO.Path.Combine(gstrAPL_PATH, "LOG", gstrPGMID & "_" & Now.ToString("yyyyMMdd") & ".log"))
+        Assert.Contains("H0161MT 伝票:504 JAN:4901234567931", strLog)
+    End Sub
+
+    <Fact>
+    Public Sub ヘッダーチェック_未登録の店舗と伝票番号なしは明細へ進まない()
+        Dim lst = TestForm.Messages(Sub() TestForm.Header(frm, 1, 9, 0, 20261210, 505))
+        Assert.Equal({"店舗が未登録です。"}, lst)
+        Assert.Equal(0, frm.mrsMeisai.RowCount)
+
+        lst = TestForm.Messages(Sub() TestForm.Header(frm, 1, 1, 0, 20261210, 0))
+        Assert.Equal({"伝票番号を入力してください。"}, lst)
+
+        lst = TestForm.Messages(Sub() TestForm.Header(frm, 1, 1, 0, 20231130, 505))
+        Assert.Single(lst)                                 ' before the lock date
+        Assert.Equal(0, frm.mrsMeisai.RowCount)
+
+        frm.txtRegi.Text = "1"
+        lst = TestForm.Messages(Sub() TestForm.Header(frm, 1, 1, 1001, 20261201, 1))
+        Assert.Equal({"既にこの伝票はあります。"}, lst)
+    End Sub
+
+    <Fact>
+    Public Sub 小計値引_明細の金額で按分して登録する()
+        TestForm.Header(frm, 1, 1, 0, 20261210, 506)
+        TestForm.Cell(frm, 0, "JAN", "4901234567931")      ' 300
+        TestForm.Cell(frm, 1, "JAN", "4901234567917")      ' 150
+        frm.txt小計値引.Text = "90"
+        TestForm.Run(frm, "txt小計値引_LostFocus", frm.txt小計値引, EventArgs.Empty)
+        Assert.Equal(450D, CDec(frm.lbl小計値引対象額.Text))
+
+        TestForm.Key(frm, 12)
+
+        Dim dtbM = TestForm.Query("SELECT SKEIANBN, URKEI FROM URTZM WHERE DENP = 506 AND DELDATE = 0 ORDER BY GYO")
+        Assert.Equal(60D, CDec(dtbM.Rows(0)("SKEIANBN")))
+        Assert.Equal(30D, CDec(dtbM.Rows(1)("SKEIANBN")))
+        Assert.Equal(240D, CDec(dtbM.Rows(0)("URKEI")))
+    End Sub
+
+    <Fact>
+    Public Sub 端数処理と税表示名の規則()
+        Assert.Equal(12D, frm.fncRound(12.9D, 0, 0))
+        Assert.Equal(13D, frm.fncRound(12.5D, 0, 1))
+        Assert.Equal(-13D, frm.fncRound(-12.1D, 0, 2))
+        Assert.Equal(12.34D, frm.fncRound(12.349D, 2, 0))
+        Assert.Equal("外10%", frm.fncGetTaxName(0, 10D))
+        Assert.Equal("内8%", frm.fncGetTaxName(1, 8D))
+        Assert.Equal("非課税", frm.fncGetTaxName(2, 0D))
+    End Sub
+
 End Class
