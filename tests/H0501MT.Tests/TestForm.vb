@@ -67,6 +67,23 @@ Friend Module TestForm
         Return lst
     End Function
 
+    ''' <summary>Runs the action; when a dialog of the type opens, answers it (once each opening).</summary>
+    Friend Sub Dialog(Of T As Form)(act As Action, answer As Action(Of T))
+        Dim lstDone As New List(Of Form)
+        Using tmr As New Timer With {.Interval = 50}
+            AddHandler tmr.Tick, Sub()
+                                     For Each f In Application.OpenForms.OfType(Of T)().ToList()
+                                         If f.Visible AndAlso Not lstDone.Contains(f) Then
+                                             lstDone.Add(f)
+                                             answer(f)
+                                         End If
+                                     Next
+                                 End Sub
+            tmr.Start()
+            act()
+        End Using
+    End Sub
+
     Friend Function Query(strSQL As String) As DataTable
         Dim dtb As New DataTable
         Using cmd = gobjCommDB.mcnnMate.CreateCommand()

@@ -170,4 +170,66 @@ Public Class frmH0501MTTest
         Assert.Equal("非課税", frm.fncGetTaxName(2, 0D))
     End Sub
 
+    <Fact>
+    Public Sub 会計_小計値引と二つの支払方法で登録する()
+        TestForm.Header(frm, 1, 1, 1002, 20261210, 507)
+        TestForm.Cell(frm, 0, "JAN", "4901234567931")
+        TestForm.Cell(frm, 0, "KOSU", "2")                 ' 300 x 2
+        TestForm.Cell(frm, 1, "JAN", "4901234567917")      ' 150
+
+        Dim strTax As String = "", decChange As Decimal
+        TestForm.Dialog(Of frmTrackingPro)(
+            Sub()
+                TestForm.Dialog(Of frmH0501MT_会計)(Sub() TestForm.Key(frm, 5),
+                    Sub(dlg)
+                        dlg.txt小計値引.Text = "70"
+                        dlg.sub小計値引計算()
+                        strTax = dlg.lblTtax.Text
+                        dlg.cbo支払(0).SelectedIndex = 1            ' 現金
+                        dlg.txt金額(0).Text = "600"
+                        dlg.cbo支払(1).SelectedIndex = 3            ' 売掛
+                        dlg.txt金額(1).Text = "248"
+                        decChange = dlg.fnc釣銭()
+                        dlg.sub決定()
+                    End Sub)
+            End Sub,
+            Sub(dlgPro)
+                gintTrackingProCD = 2
+                dlgPro.Close()
+            End Sub)
+
+        Assert.Equal("68", strTax)                          ' 10% of 750 less the 70 discount
+        Assert.Equal(100D, decChange)                       ' 600 + 248 against 748
+        Dim dtbT = TestForm.Query("SELECT DKUBN, DATA1, DATA3, DATA6 FROM URTZT WHERE DENP = 507 AND DELDATE = 0 ORDER BY GYO")
+        Assert.Equal(748D, CDec(dtbT.Rows(0)("DATA3")))
+        Assert.Equal(-70D, CDec(dtbT.Rows(0)("DATA6")))
+        Assert.Equal({1, 3, 81}, dtbT.Rows.Cast(Of DataRow)().Skip(1).Take(3).Select(Function(r) CInt(r("DKUBN"))).ToArray())
+        Assert.Equal(500D, CDec(dtbT.Rows(1)("DATA1")))     ' the cash less the change
+        Assert.Equal(248D, CDec(dtbT.Rows(2)("DATA1")))
+        Assert.Equal(2D, CDec(dtbT.Rows(3)("DATA1")))       ' the promotion picked
+        Assert.Equal(70D, CDec(TestForm.Query("SELECT SUM(SKEIANBN) FROM URTZM WHERE DENP = 507 AND DELDATE = 0").Rows(0)(0)))
+    End Sub
+
+    <Fact>
+    Public Sub 設定_納品書印刷の既定値とタブストップを保存して画面に反映する()
+        Dim strFile As String = gstrAPL_PATH & "\INI\H0501MT_売上入力.xml"
+        Dim strSaved As String = IO.File.ReadAllText(strFile)
+        Try
+            TestForm.Dialog(Of frmH0501MT_設定)(Sub() TestForm.Key(frm, 17),
+                Sub(dlg)
+                    dlg.dgv項目.Rows(1).Cells(6).Value = "False"     ' 納品書印刷: not checked
+                    dlg.dgv項目.Rows(6).Cells(4).Value = 0           ' 備考: Enter passes it by
+                    dlg.sub保存()
+                End Sub)
+
+            Dim strXml As String = IO.File.ReadAllText(strFile)
+            Assert.Contains("<Xml納品書印刷>納品書印刷,0000,0001,0002,0001,00002,   False,", strXml)
+            Assert.Contains("<Xml備考>備考,0000,0000,0007,0000,", strXml)
+            Assert.False(frm.chkPrint.Checked)
+            Assert.False(frm.txtBiko.TabStop)
+        Finally
+            IO.File.WriteAllText(strFile, strSaved)
+        End Try
+    End Sub
+
 End Class
