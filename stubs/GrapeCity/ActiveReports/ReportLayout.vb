@@ -177,6 +177,11 @@ Namespace GrapeCity.ActiveReports
                     Case TypeOf ctl Is SectionReportModel.Line
                         Dim lin = DirectCast(ctl, SectionReportModel.Line)
                         subDrawLine(lin.X1, msngY + lin.Y1, lin.X2, msngY + lin.Y2, lin.LineWeight)
+                    Case TypeOf ctl Is Picture
+                        Dim pic = DirectCast(ctl, Picture)
+                        Dim img = TryCast(If(pic.DataField = "" OrElse mdtb Is Nothing OrElse Not mdtb.Columns.Contains(pic.DataField), pic.Image, mdtb.Rows(intRow)(pic.DataField)), Image)
+                        Dim rectInch As New RectangleF(msngLeft + pic.Left, msngTop + sngTop, pic.Width, pic.Height)
+                        If img IsNot Nothing Then mpage.Drawings.Add(Sub(g, u) g.DrawImage(img, rectInch.X * u, rectInch.Y * u, rectInch.Width * u, rectInch.Height * u))
                     Case TypeOf ctl Is Shape
                         Dim shp = DirectCast(ctl, Shape)
                         subDrawBox(shp.Left, sngTop, shp.Width, shp.Height, 1, If(shp.Style = ShapeType.RoundRect, shp.RoundingRadius, 0), shp.BackColor)

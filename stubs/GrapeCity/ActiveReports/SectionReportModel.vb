@@ -70,6 +70,13 @@ Namespace GrapeCity.ActiveReports.SectionReportModel
         Public Property Value As Object
     End Class
 
+    ''' <summary>An image, from its DataField (an Image column) or Image.</summary>
+    Public Class Picture
+        Inherits ARControl
+        Public Property DataField As String = ""
+        Public Property Image As Image
+    End Class
+
     Public Class Line
         Inherits ARControl
         Public Property LineWeight As Single = 1
