@@ -1,0 +1,125 @@
+Imports Xunit
+
+''' <summary>Printing from the sales-slip screen: preview, quick print, 印刷ｸﾘｱ and the print tables.</summary>
+Public Class frmH0501MT印刷Test
+    Implements IDisposable
+
+    Private ReadOnly frm As frmH0501MT = TestForm.Open()
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        frm.Close()
+        frm.Dispose()
+    End Sub
+
+    ''' <summary>Saves a slip of a product line with the print box checked (waiting for print).</summary>
+    Private Sub subSave(intDenp As Integer)
+        frm.chkPrint.Checked = True
+        TestForm.Header(frm, 1, 1, 1001, Today.ToString("yyyyMMdd"), intDenp)
+        TestForm.Cell(frm, 0, "JAN", "4901234567900")
+        TestForm.Key(frm, 12)
+    End Sub
+
+    Private Function fncWaiting(intDenp As Integer) As Boolean
+        Return TestForm.Query("SELECT * FROM URTZT WHERE DKUBN = 0 AND DATA13 = 1 AND DELDATE = 0 AND DENP = " & intDenp.ToString()).Rows.Count > 0
+    End Function
+
+    ''' <summary>The print table of the waiting slips, as F9 builds it.</summary>
+    Private Function fncPrintTable() As DataTable
+        Dim dtb As New DataTable
+        Dim strSQL As String = CStr(TestForm.Run(frm, "fncMakePrintSQL", CInt(Today.AddMonths(-1).ToString("yyyyMMdd")), CInt(Today.AddMonths(3).ToString("yyyyMMdd"))))
+        Assert.True(gobjURTZ.FncSQL_DataTable_EXEC(strSQL, dtb) > 0)
+        Return dtb
+    End Function
+
+    <Fact>
+    Public Sub 印刷_待ちの伝票を納品書でプレビューし印刷済にする()
+        subSave(601)
+        Assert.True(fncWaiting(601))
+
+        Dim intPages As Integer
+        TestForm.Dialog(Of frmViewH0501)(Sub() TestForm.Key(frm, 9),
+            Sub(dlg)
+                intPages = dlg.Viewer1.Document.Pages.Count
+                dlg.DialogResult = DialogResult.Yes
+            End Sub)
+
+        Assert.True(intPages >= 1)
+        Assert.False(fncWaiting(601))
+    End Sub
+
+    <Fact>
+    Public Sub 即時印刷_登録と同時にPDFの待ち行列へ印刷する()
+        gintPrintMode = 14
+        Dim dtmStart As Date = Now.AddSeconds(-1)
+        subSave(602)
+
+        Dim lstNew As New List(Of String)
+        For i = 1 To 60
+            lstNew = IO.Directory.GetFiles(IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")).
+                Where(Function(f) IO.File.GetLastWriteTime(f) >= dtmStart).ToList()
+            If lstNew.Count > 0 Then Exit For
+            Threading.Thread.Sleep(500)
+        Next
+        Assert.NotEmpty(lstNew)
+    End Sub
+
+    <Fact>
+    Public Sub 印刷クリア_待ちの伝票を印刷対象外にする()
+        subSave(603)
+        Assert.True(fncWaiting(603))
+
+        Dim lst = TestForm.Messages(Sub() TestForm.Key(frm, 15), DialogResult.Yes)
+
+        Assert.Single(lst)
+        Assert.False(fncWaiting(603))
+    End Sub
+
+    <Fact>
+    Public Sub 印刷表_請求書と納品書は伝票ごとに3部を順に並べる()
+        subSave(604)
+        Dim dtbBill = CType(TestForm.Run(frm, "gdtbPrintToBill", fncPrintTable()), DataTable)
+        Dim rows = dtbBill.Select("DENP = 604")
+        Assert.Equal({"請求書", "納品書", "請求書(控)"}, rows.Select(Function(r) CStr(r("TITLE"))).ToArray())
+        Assert.Equal({0, 1, 2}, rows.Select(Function(r) CInt(r("DENP_TYPE"))).ToArray())
+
+        Dim dtbNorretra = CType(TestForm.Run(frm, "gdtbPrintToNorretra", fncPrintTable()), DataTable)
+        rows = dtbNorretra.Select("DENP = 604")
+        Assert.Equal({"納  品  書", "納  品  書（控）", "受  領  書"}, rows.Select(Function(r) CStr(r("TITLE"))).ToArray())
+        Assert.All(rows, Sub(r) Assert.Equal("掛売", CStr(r("KUBN_NM"))))
+        Assert.All(rows, Sub(r) Assert.Equal("佐藤 一郎", CStr(r("TANTO_INI_NM"))))
+    End Sub
+
+    <Fact>
+    Public Sub 印刷表_Fenviriaはその他名871ごとに1部と税率の行を作る()
+        subSave(605)
+        Dim dtbTax As New DataTable
+        Dim dtbOut As New DataTable
+        Dim dtbPrint = fncPrintTable()
+        dtbTax.Columns.Add("KUBN", GetType(Int32))
+        For Each strCol In {"DDATE", "DENP", "TAXRATE"}
+            dtbTax.Columns.Add(strCol, GetType(Int32))
+        Next
+        For Each strCol In {"STaxedAmount", "UTaxedAmount", "STax", "UTax", "HTaxedAmount"}
+            dtbTax.Columns.Add(strCol, GetType(Decimal)).DefaultValue = 0
+        Next
+        gobjURTZ.FncSQL_DataTable_EXEC(CStr(TestForm.Run(frm, "fncMakePrintTaxSQL", CInt(Today.AddMonths(-1).ToString("yyyyMMdd")), CInt(Today.AddMonths(3).ToString("yyyyMMdd")))), dtbTax)
+
+        Assert.True(CBool(TestForm.Run(frm, "gdtbPrintToFenviria", dtbPrint, dtbTax, dtbOut)))
+
+        Dim rows = dtbOut.Select("DENP = 605")
+        Dim strKey As String = "1_1_山田商店_" & Today.ToString("yyyyMMdd") & "_605_"
+        Assert.Equal({strKey & "1", strKey & "2", strKey & "3"}, rows.Select(Function(r) CStr(r("PAGE_BREAK_CD"))).ToArray())
+        Assert.Equal("( 10%税込対象額" & Environment.NewLine, CStr(rows(0)("TAXRATE_TEXT")))
+        Assert.Equal("様", CStr(rows(0)("KEISYOU")))
+    End Sub
+
+    <Fact>
+    Public Sub 印刷表_領収証の顧客区分名()
+        subSave(606)
+        Dim dtb = fncPrintTable()
+        TestForm.Run(frm, "SetSNAME_NM", dtb)
+        Dim row = dtb.Select("DENP = 606")(0)
+        Assert.Equal({"現金", "一般", "締め日 月末"}, {CStr(row("SNAME1_NM")), CStr(row("SNAME2_NM")), CStr(row("SNAME3_NM"))})
+    End Sub
+
+End Class
