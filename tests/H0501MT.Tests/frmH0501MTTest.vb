@@ -232,4 +232,124 @@ Public Class frmH0501MTTest
         End Try
     End Sub
 
+    <Fact>
+    Public Sub 担当者変更_パスワードを確かめて担当者を替える()
+        TestForm.Dialog(Of cls共通.mFrmPassWord)(
+            Sub()
+                TestForm.Dialog(Of frmMASTER_GET.mfrmMASTER_GET)(Sub() TestForm.Key(frm, 13),
+                    Sub(dlg)
+                        dlg.mblnOutFlag = True
+                        dlg.mlngOutCD = 1002
+                        dlg.DialogResult = DialogResult.OK
+                    End Sub)
+            End Sub,
+            Sub(dlgPass)
+                dlgPass.mintPassWord = 1234
+                dlgPass.DialogResult = DialogResult.OK
+            End Sub)
+
+        Assert.Equal("1002", frm.CntHP.mcntHP_NAME(8))
+        Assert.Equal("田中 花子", frm.CntHP.mcntHP_NAME(9))
+        Assert.Equal(1002L, glngIni担当者)
+    End Sub
+
+    <Fact>
+    Public Sub 終了_担当者とレベルを設定ファイルに書き戻す()
+        Dim strFile As String = gstrAPL_PATH & "\INI\初期設定.xml"
+        Dim strSaved As String = IO.File.ReadAllText(strFile)
+        Try
+            glngIni担当者 = 1002
+            gintIni担当Level = 1
+            TestForm.Key(frm, 1)
+
+            Assert.False(frm.Visible)
+            Dim strXml As String = IO.File.ReadAllText(strFile)
+            Assert.Contains("<Xml担当者>1002</Xml担当者>", strXml)
+            Assert.Contains("<Xml担当Level>1</Xml担当Level>", strXml)
+        Finally
+            IO.File.WriteAllText(strFile, strSaved)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub 中止_入力中の伝票を消してヘッダーに戻る()
+        TestForm.Header(frm, 1, 1, 1001, 20261210, 508)
+        TestForm.Cell(frm, 0, "JAN", "4901234567900")
+
+        TestForm.Key(frm, 3)
+
+        Assert.Equal(0, frm.mrsMeisai.RowCount)
+        Assert.Equal("0", frm.lblTotal.Text)
+        Assert.Equal("", frm.txt顧客.Text.Trim("0"c))
+    End Sub
+
+    <Fact>
+    Public Sub 検索_店舗の検索とEOSコードからJANを入れる()
+        TestForm.Dialog(Of frmMASTER_GET.mfrmMASTER_GET)(
+            Sub() TestForm.Run(frm, "txtTenpo_KeyDown", frm.txtTenpo, New KeyEventArgs(Keys.Home)),
+            Sub(dlg)
+                Assert.Equal(2, CType(dlg.Controls.OfType(Of DataGridView)().First().DataSource, DataView).Count)
+                dlg.mblnOutFlag = True
+                dlg.mlngOutCD = 2
+                dlg.mstrOutNM = "駅前店"
+                dlg.DialogResult = DialogResult.OK
+            End Sub)
+        Assert.Equal("2", frm.txtTenpo.Text)
+        Assert.Equal("駅前店", frm.lblTenpoNM.Text)
+
+        TestForm.Header(frm, 1, 2, 0, 20261210, 509)
+        frm.mrsMeisai.CurrentCellPosition = New GrapeCity.Win.MultiRow.CellPosition(0, "JAN")
+        frm.mrsMeisai.EditingControl.Text = "1234"
+        TestForm.Run(frm, "EditingControl_KeyDown", frm.mrsMeisai.EditingControl, New KeyEventArgs(Keys.Add))
+
+        Assert.Equal("ボールペン", frm.mrsMeisai(0, "JAN_NM").Value)
+        Assert.Equal("EOSｺｰﾄﾞ: 1234", frm.mrsMeisai(0, "EOS").Value)
+    End Sub
+
+    <Fact>
+    Public Sub 商品売上履歴_明細の商品の売上を一覧する()
+        TestForm.Header(frm, 1, 1, 0, 20261210, 510)
+        TestForm.Cell(frm, 0, "JAN", "4901234567894")
+        TestForm.Run(frm, "mrsMeisai_LostFocus", frm.mrsMeisai, EventArgs.Empty)
+        Dim intRows As Integer = -1
+        TestForm.Dialog(Of Frm商品売上履歴.mFrm商品売上履歴)(Sub() TestForm.Key(frm, 19),
+            Sub(dlg)
+                intRows = CType(dlg.Controls.OfType(Of DataGridView)().First().DataSource, DataView).Count
+                dlg.Close()
+            End Sub)
+        Assert.True(intRows >= 1)                          ' the seeded slip 1 sold it
+    End Sub
+
+    <Fact>
+    Public Sub 顧客売上履歴_顧客の売上を一覧する()
+        frm.txt顧客.Text = "1002"
+        Dim intRows As Integer = -1
+        TestForm.Dialog(Of Frm顧客売上履歴.mFrm顧客売上履歴)(Sub() TestForm.Key(frm, 20),
+            Sub(dlg)
+                intRows = CType(dlg.Controls.OfType(Of DataGridView)().First().DataSource, DataView).Count
+                dlg.Close()
+            End Sub)
+        Assert.True(intRows >= 1)                          ' the seeded return of slip 3
+    End Sub
+
+    <Fact>
+    Public Sub 商品緊急登録_新しい商品を登録して明細に入れる()
+        TestForm.Header(frm, 1, 1, 0, 20261210, 511)
+        frm.mrsMeisai.CurrentCellPosition = New GrapeCity.Win.MultiRow.CellPosition(0, "JAN")
+        TestForm.Dialog(Of Frm商品緊急登録.Frm商品緊急登録)(Sub() TestForm.Key(frm, 21),
+            Sub(dlg)
+                Dim txt = dlg.Controls.OfType(Of TextBox)().ToList()
+                txt(1).Text = "緊急の商品"
+                txt(2).Text = "20"
+                txt(3).Text = "500"
+                dlg.Controls.OfType(Of Button)().First().PerformClick()
+            End Sub)
+
+        Dim dtb = TestForm.Query("SELECT CD, UKINS FROM SYOHN WHERE NM = '緊急の商品'")
+        Assert.Equal(1, dtb.Rows.Count)
+        Assert.Equal(550D, CDec(dtb.Rows(0)("UKINS")))
+        Assert.Equal(CLng(dtb.Rows(0)("CD")), gudtMeisai(1).lngJAN)
+        Assert.Equal("KOSU", frm.mrsMeisai.CurrentCell.Name)
+    End Sub
+
 End Class

@@ -43,5 +43,16 @@ Namespace GrapeCity.Win.MultiRow
         Protected Overrides Function ProcessDialogKey(keyData As Keys) As Boolean
             Return mobjGrid.fncShortcut(keyData) OrElse MyBase.ProcessDialogKey(keyData)
         End Function
+
+        ''' <summary>The value of the text being typed.</summary>
+        Public Shadows Property Value As Decimal
+            Get
+                ValidateEditText()
+                Return MyBase.Value
+            End Get
+            Set(value As Decimal)
+                MyBase.Value = value
+            End Set
+        End Property
     End Class
 End Namespace
