@@ -9,13 +9,29 @@ Imports Xunit
 ''' </summary>
 Friend Module TestForm
 
+    Private mstrIni As String
+
+    Private ReadOnly Property IniFile As String
+        Get
+            Return IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "INI", "初期設定.xml")
+        End Get
+    End Property
+
     Friend Function Open() As frmH0501MT
         TestDb.Open()
+        mstrIni = IO.File.ReadAllText(IniFile)
         Dim frm As New frmH0501MT(gobjCommDB)
         frm.Show()
         Application.DoEvents()
         Return frm
     End Function
+
+    ''' <summary>Closes the screen (which writes the start-up settings back) and restores the settings file.</summary>
+    Friend Sub Close(frm As frmH0501MT)
+        frm.Close()
+        frm.Dispose()
+        IO.File.WriteAllText(IniFile, mstrIni)
+    End Sub
 
     ''' <summary>Calls a private member of the form.</summary>
     Friend Function Run(frm As frmH0501MT, strName As String, ParamArray args() As Object) As Object

@@ -7,8 +7,7 @@ Public Class frmH0501MTTest
     Private ReadOnly frm As frmH0501MT = TestForm.Open()
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        frm.Close()
-        frm.Dispose()
+        TestForm.Close(frm)
     End Sub
 
     <Fact>
@@ -255,20 +254,14 @@ Public Class frmH0501MTTest
 
     <Fact>
     Public Sub 終了_担当者とレベルを設定ファイルに書き戻す()
-        Dim strFile As String = gstrAPL_PATH & "\INI\初期設定.xml"
-        Dim strSaved As String = IO.File.ReadAllText(strFile)
-        Try
-            glngIni担当者 = 1002
-            gintIni担当Level = 1
-            TestForm.Key(frm, 1)
+        glngIni担当者 = 1002
+        gintIni担当Level = 1
+        TestForm.Key(frm, 1)
 
-            Assert.False(frm.Visible)
-            Dim strXml As String = IO.File.ReadAllText(strFile)
-            Assert.Contains("<Xml担当者>1002</Xml担当者>", strXml)
-            Assert.Contains("<Xml担当Level>1</Xml担当Level>", strXml)
-        Finally
-            IO.File.WriteAllText(strFile, strSaved)
-        End Try
+        Assert.False(frm.Visible)
+        Dim strXml As String = IO.File.ReadAllText(gstrAPL_PATH & "\INI\初期設定.xml")
+        Assert.Contains("<Xml担当者>1002</Xml担当者>", strXml)
+        Assert.Contains("<Xml担当Level>1</Xml担当Level>", strXml)
     End Sub
 
     <Fact>

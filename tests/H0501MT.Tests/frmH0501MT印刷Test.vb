@@ -7,8 +7,7 @@ Public Class frmH0501MT印刷Test
     Private ReadOnly frm As frmH0501MT = TestForm.Open()
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        frm.Close()
-        frm.Dispose()
+        TestForm.Close(frm)
     End Sub
 
     ''' <summary>Saves a slip of a product line with the print box checked (waiting for print).</summary>
