@@ -5,7 +5,7 @@ Imports Oracle.DataAccess.Client
 Namespace clsURTZ
     Public Enum enmT_DKUBN
         Mobile_T = 81
-        再発行_T = 99
+        再発行_T = 83
     End Enum
 
     Public Class ClsURTZ
@@ -117,6 +117,9 @@ Namespace clsURTZ
         Public mintMB_udt_Max As Integer
         Public mintT_udt_Max As Integer
         Public mintM_Raed_Max As Integer
+
+        ''' <summary>The DKUBN of the rows per tax rate.</summary>
+        Private Const C_税率別 As Integer = 101
 
         Private Const C_KEY As String = "KAISYA = :KAISYA AND S_DATE = :S_DATE AND TENPO = :TENPO AND REGNO = :REGNO AND KUBN = :KUBN" &
                                         " AND KYAKU = :KYAKU AND DDATE = :DDATE AND DENP = :DENP AND DELDATE = 0"
@@ -239,10 +242,11 @@ Namespace clsURTZ
         End Function
 
         ''' <summary>Reads the slip mudtKey: its lines into mudtM(1..mintM_Raed_Max), its total rows
-        ''' into mudtT(1..n), and the customer code into mudtKey.</summary>
+        ''' into mudtT(1..n) (not the rows per tax rate, which a write makes anew), and the customer
+        ''' code into mudtKey.</summary>
         Public Function FncURTZ_DATA_Get() As Boolean
             Dim dtbM = DB.Table(mcnnMate, "SELECT * FROM URTZM WHERE BGYO = 0 AND " & C_KEY & " ORDER BY GYO", fncKey().ToArray())
-            Dim dtbT = DB.Table(mcnnMate, "SELECT * FROM URTZT WHERE " & C_KEY & " ORDER BY GYO", fncKey().ToArray())
+            Dim dtbT = DB.Table(mcnnMate, "SELECT * FROM URTZT WHERE DKUBN < " & C_税率別.ToString() & " AND " & C_KEY & " ORDER BY GYO", fncKey().ToArray())
             If dtbT.Rows.Count = 0 Then Return False
             mudtKey.intKAISYA = mintKaisya
             mudtKey.lngCCD = DB.Lng(dtbT.Rows(0)("CCD"))

@@ -75,6 +75,8 @@ Public Class frmH0501MTTest
         Assert.Equal(5D, CDec(dtbM.Rows(0)("KOSU")))
         Assert.Equal(2D, CDec(dtbM.Rows(1)("KOSU")))
         Assert.Equal(3, TestForm.Query("SELECT * FROM URTZM WHERE DENP = 1 AND DDATE = 20261201 AND DELDATE > 0").Rows.Count)
+        Dim dtbT = TestForm.Query("SELECT DKUBN FROM URTZT WHERE DENP = 1 AND DDATE = 20261201 AND DELDATE = 0 ORDER BY GYO")
+        Assert.Equal({0, 1, 101, 101, 83}, dtbT.Rows.Cast(Of DataRow)().Select(Function(r) CInt(r("DKUBN"))).ToArray())
     End Sub
 
     <Fact>
