@@ -80,8 +80,13 @@ Public Class frmH0501MTTest
     End Sub
 
     <Fact>
-    Public Sub 削除_読み込んだ返品伝票を削除する()
-        TestForm.Key(frm, 8)
+    Public Sub 削除_パスワードの後に読み込んだ返品伝票を削除する()
+        TestForm.Dialog(Of FrmPassWard.frmPassW)(Sub() TestForm.Key(frm, 8),
+            Sub(dlg)
+                dlg.Controls.OfType(Of TextBox)().First().Text = "1234"
+                GetType(Form).GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).
+                    Invoke(dlg, {New KeyEventArgs(Keys.Enter)})
+            End Sub)
         Assert.Equal(処理Mode.削除, genmMode)
         frm.txtRegi.Text = "1"
         TestForm.Header(frm, 2, 1, 1002, 20261206, 3)
