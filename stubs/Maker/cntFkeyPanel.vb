@@ -105,8 +105,10 @@ Namespace cntFkeyPanel
             mbtnKey((intKey - 1) Mod 12 + 1).Focus()
         End Sub
 
-        ''' <summary>Raises cntFkey_Down for the key when it is enabled.</summary>
+        ''' <summary>Raises cntFkey_Down for the key when it is enabled; F1-F12 are 13-24 while the
+        ''' Shift layer is shown.</summary>
         Public Sub cntFkey_Down_Chk(intKey As Integer)
+            If intKey <= 12 Then intKey += mintLayer
             If intKey >= 1 AndAlso intKey <= 24 AndAlso mcntFPintF_FUNC(intKey) Then RaiseEvent cntFkey_Down(intKey)
         End Sub
     End Class
