@@ -21,6 +21,8 @@ Namespace GrapeCity.ActiveReports
         Private ReadOnly mlstKey As New List(Of Object)
         Private ReadOnly mlstGroupStart As New List(Of Integer)
         Private ReadOnly mlstCross As New List(Of Tuple(Of ARControl, Single))
+        ''' <summary>The index of the page where the outermost group of each page started.</summary>
+        Private ReadOnly mdicGroupPage As New Dictionary(Of Page, Integer)
         Private ReadOnly msngWidth, msngHeight, msngLeft, msngTop, msngBodyBottom As Single
         Private mpage As Page
         Private msngY As Single
@@ -97,6 +99,7 @@ Namespace GrapeCity.ActiveReports
                    msngY + hdr.Height > msngBodyBottom Then subNewPage(k)
                 mlstKey.Add(fncKey(hdr, intRow))
                 mlstGroupStart.Add(mrpt.Document.Pages.Count - 1)
+                If k = 0 Then mdicGroupPage(mpage) = mlstGroupStart(0)
                 subRender(hdr, intRow)
             Next
             mintRow = intRow
@@ -134,6 +137,7 @@ Namespace GrapeCity.ActiveReports
             subEndPage()
             mpage = New Page With {.Width = msngWidth, .Height = msngHeight}
             mrpt.Document.Pages.Add(mpage)
+            mdicGroupPage(mpage) = If(mlstGroupStart.Count > 0, mlstGroupStart(0), mrpt.Document.Pages.Count - 1)
             msngY = 0
             mlstCross.Clear()
             If mpageHeader IsNot Nothing Then subRender(mpageHeader, Math.Max(mintRow, 0))
@@ -191,11 +195,9 @@ Namespace GrapeCity.ActiveReports
                     Case TypeOf ctl Is SectionReportModel.TextBox
                         Dim txt = DirectCast(ctl, SectionReportModel.TextBox)
                         If txt.SummaryType = SummaryType.PageCount Then
-                            Dim page = mpage, intStart As Integer = If(mlstGroupStart.Count > 0, mlstGroupStart(0), 0)
-                            If txt.SummaryRunning = SummaryRunning.None Then intStart = 0
-                            Dim doc = mrpt.Document
+                            Dim page = mpage, doc = mrpt.Document, dic = mdicGroupPage, blnGroup As Boolean = txt.SummaryRunning <> SummaryRunning.None
                             subDrawText(Nothing, txt.Style, txt.Left, sngTop, txt.Width, txt.Height,
-                                        Function() fncFormat(doc.Pages.IndexOf(page) - intStart + 1, txt.OutputFormat), False)
+                                        Function() fncFormat(doc.Pages.IndexOf(page) - If(blnGroup, dic(page), 0) + 1, txt.OutputFormat), False)
                         Else
                             Dim strText As String = If(txt.DataField = "", txt.Text, fncFormat(fncValue(txt, intRow), txt.OutputFormat))
                             subDrawText(strText, txt.Style, txt.Left, sngTop, txt.Width, txt.Height, Nothing, txt.MultiLine)
