@@ -8,18 +8,10 @@ Namespace FrmPassWard
     Public Class frmPassW
         Inherits Form
 
-        Private ReadOnly mtxtPassWord As New TextBox With {.UseSystemPasswordChar = True, .Location = New Point(12, 36), .Width = 200}
+        Private ReadOnly mtxtPassWord As TextBox
 
         Public Sub New()
-            Text = "パスワード"
-            ClientSize = New Size(224, 72)
-            StartPosition = FormStartPosition.CenterParent
-            FormBorderStyle = FormBorderStyle.FixedDialog
-            MinimizeBox = False
-            MaximizeBox = False
-            KeyPreview = True
-            Controls.Add(New Label With {.Text = "パスワードを入力してください", .Location = New Point(12, 10), .AutoSize = True})
-            Controls.Add(mtxtPassWord)
+            mtxtPassWord = PassWordLayout.Layout(Me, "パスワード")
         End Sub
 
         Protected Overrides Sub OnKeyDown(e As KeyEventArgs)

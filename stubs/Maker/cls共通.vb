@@ -31,18 +31,10 @@ Namespace cls共通
         Inherits Form
         Public mintPassWord As Integer
 
-        Private ReadOnly mtxtPassWord As New TextBox With {.UseSystemPasswordChar = True, .Location = New Point(12, 36), .Width = 200}
+        Private ReadOnly mtxtPassWord As TextBox
 
         Public Sub New()
-            Text = "担当者パスワード"
-            ClientSize = New Size(224, 72)
-            StartPosition = FormStartPosition.CenterParent
-            FormBorderStyle = FormBorderStyle.FixedDialog
-            MinimizeBox = False
-            MaximizeBox = False
-            KeyPreview = True
-            Controls.Add(New Label With {.Text = "パスワードを入力してください", .Location = New Point(12, 10), .AutoSize = True})
-            Controls.Add(mtxtPassWord)
+            mtxtPassWord = PassWordLayout.Layout(Me, "担当者パスワード")
         End Sub
 
         Protected Overrides Sub OnVisibleChanged(e As EventArgs)
