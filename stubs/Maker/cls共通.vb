@@ -39,7 +39,7 @@ Namespace cls共通
 
         Protected Overrides Sub OnVisibleChanged(e As EventArgs)
             MyBase.OnVisibleChanged(e)
-            If Visible Then mtxtPassWord.Text = ""
+            If Visible Then mtxtPassWord.Text = "" : mintPassWord = 0
         End Sub
 
         Protected Overrides Sub OnKeyDown(e As KeyEventArgs)

@@ -88,6 +88,7 @@ Friend Module TestForm
         Dim lstDone As New List(Of Form)
         Using tmr As New Timer With {.Interval = 50}
             AddHandler tmr.Tick, Sub()
+                                     lstDone.RemoveAll(Function(f) Not f.Visible)
                                      For Each f In Application.OpenForms.OfType(Of T)().ToList()
                                          If f.Visible AndAlso Not lstDone.Contains(f) Then
                                              lstDone.Add(f)

@@ -238,25 +238,41 @@ Public Class frmH0501MTTest
         End Try
     End Sub
 
+    ''' <summary>Shift+F1: picks the staff (the search reopened after a refusal is closed) and
+    ''' answers the password dialog; returns the messages shown.</summary>
+    Private Function fnc担当者変更(lngTanto As Long, answer As Action(Of cls共通.mFrmPassWord)) As List(Of String)
+        Dim intPick As Integer = 0
+        Return TestForm.Messages(
+            Sub() TestForm.Dialog(Of cls共通.mFrmPassWord)(
+                Sub()
+                    TestForm.Dialog(Of frmMASTER_GET.mfrmMASTER_GET)(Sub() TestForm.Key(frm, 13),
+                        Sub(dlg)
+                            intPick += 1
+                            dlg.mblnOutFlag = (intPick = 1)
+                            dlg.mlngOutCD = lngTanto
+                            dlg.DialogResult = If(intPick = 1, DialogResult.OK, DialogResult.Cancel)
+                        End Sub)
+                End Sub, answer))
+    End Function
+
     <Fact>
     Public Sub 担当者変更_パスワードを確かめて担当者を替える()
-        TestForm.Dialog(Of cls共通.mFrmPassWord)(
-            Sub()
-                TestForm.Dialog(Of frmMASTER_GET.mfrmMASTER_GET)(Sub() TestForm.Key(frm, 13),
-                    Sub(dlg)
-                        dlg.mblnOutFlag = True
-                        dlg.mlngOutCD = 1002
-                        dlg.DialogResult = DialogResult.OK
-                    End Sub)
-            End Sub,
-            Sub(dlgPass)
-                dlgPass.mintPassWord = 1234
-                dlgPass.DialogResult = DialogResult.OK
-            End Sub)
+        fnc担当者変更(1002, Sub(dlgPass)
+                            dlgPass.mintPassWord = 1234
+                            dlgPass.DialogResult = DialogResult.OK
+                        End Sub)
 
         Assert.Equal("1002", frm.CntHP.mcntHP_NAME(8))
         Assert.Equal("田中 花子", frm.CntHP.mcntHP_NAME(9))
         Assert.Equal(1002L, glngIni担当者)
+
+        fnc担当者変更(1001, Nothing)
+        Assert.Equal(1001L, glngIni担当者)
+
+        ' closed without Enter: the password typed last time does not count
+        Dim lstMsg = fnc担当者変更(1002, Sub(dlgPass) dlgPass.Close())
+        Assert.Contains("パスワードが違います。担当者入力できません", lstMsg)
+        Assert.Equal(1001L, glngIni担当者)
     End Sub
 
     <Fact>
