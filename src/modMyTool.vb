@@ -35,6 +35,7 @@ Module modMyTool
     Public Function subShowCalendar(ByVal txt As Object, ByVal frm As Form) As Boolean
         Dim dtmDate As Date
         Dim calDate As New MonthCalendar With {.MaxSelectionCount = 1, .Location = New Point(4, 4)}
+        calDate.Font = New Font(calDate.Font.FontFamily, 8)     'Mono は既定のフォントでは日を描かない
         Dim frmCalendar As New Form With {.Text = "カレンダー", .FormBorderStyle = FormBorderStyle.FixedDialog, .StartPosition = FormStartPosition.CenterParent,
             .MinimizeBox = False, .MaximizeBox = False, .ShowInTaskbar = False, .KeyPreview = True}
 
