@@ -46,10 +46,19 @@ Partial Public Class frmH0501MT
     Private Sub sub画面項目セット処理()
         For i As Integer = 1 To C_MAX_項目
             mctrlKey(i).TabStop = (modH0501MT.gudt項目Data(i).intTabStop <> 0)
-            If modH0501MT.gintCursorOrderType = 1 Then mctrlKey(i).TabIndex = modH0501MT.gudt項目Data(i).intIndex
+            '順番は2つおき：返品元伝票日付がレジ番号の次に入る
+            If modH0501MT.gintCursorOrderType = 1 Then fncKeyTabControl(i).TabIndex = modH0501MT.gudt項目Data(i).intIndex * 2
         Next
+        If modH0501MT.gintCursorOrderType = 1 Then txt返品元伝票日付.TabIndex = txtRegi.TabIndex + 1
         chkReceipt.TabStop = chkPrint.TabStop
     End Sub
+
+    ''' <summary>
+    ''' ヘッダーのタブ順に並ぶコントロール(納品書印刷は grpPrint の中)
+    ''' </summary>
+    Private Function fncKeyTabControl(ByVal i As Integer) As Control
+        Return If(mctrlKey(i).Parent Is grpPrint, grpPrint, mctrlKey(i))
+    End Function
 
 #End Region
 
@@ -93,7 +102,7 @@ Partial Public Class frmH0501MT
         Dim ctrlFirst As Control = Nothing
         For i As Integer = 1 To C_MAX_項目
             Dim ctrl As Control = mctrlKey(i)
-            If ctrl.Enabled AndAlso ctrl.Visible AndAlso ctrl.TabStop AndAlso (ctrlFirst Is Nothing OrElse ctrl.TabIndex < ctrlFirst.TabIndex) Then ctrlFirst = ctrl
+            If ctrl.Enabled AndAlso ctrl.Visible AndAlso ctrl.TabStop AndAlso (ctrlFirst Is Nothing OrElse fncKeyTabControl(i).TabIndex < fncKeyTabControl(CInt(ctrlFirst.Tag)).TabIndex) Then ctrlFirst = ctrl
         Next
         If ctrlFirst IsNot Nothing Then ctrlFirst.Focus()
     End Sub

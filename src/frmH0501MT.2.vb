@@ -100,6 +100,7 @@ Partial Public Class frmH0501MT
 
         'ヘッドパネルの基本設定を行います.
         Call subInit_HeadPanel()
+        Call sub画面項目セット処理()
 
         'ファンクションパネルの基本設定を行います.
         Call subInit_FuncPanel(mblnFkeyUse)

@@ -225,14 +225,30 @@ Public Class frmH0501MTTest
                 Sub(dlg)
                     dlg.dgv項目.Rows(1).Cells(6).Value = "False"     ' 納品書印刷: not checked
                     dlg.dgv項目.Rows(6).Cells(4).Value = 0           ' 備考: Enter passes it by
+                    dlg.cboカーソル移動順.SelectedIndex = 1          ' by 順番: 店舗, 区分, 納品書印刷
+                    dlg.dgv項目.Rows(2).Cells(3).Value = 1
+                    dlg.dgv項目.Rows(0).Cells(3).Value = 2
+                    dlg.dgv項目.Rows(1).Cells(3).Value = 3
                     dlg.sub保存()
                 End Sub)
 
             Dim strXml As String = IO.File.ReadAllText(strFile)
-            Assert.Contains("<Xml納品書印刷>納品書印刷,0000,0001,0002,0001,00002,   False,", strXml)
+            Assert.Contains("<Xml納品書印刷>納品書印刷,0000,0001,0003,0001,00002,   False,", strXml)
             Assert.Contains("<Xml備考>備考,0000,0000,0007,0000,", strXml)
             Assert.False(frm.chkPrint.Checked)
             Assert.False(frm.txtBiko.TabStop)
+            Assert.Same(frm.txtTenpo, frm.ActiveControl)
+            frm.SelectNextControl(frm.cboKUBUN, True, True, True, True)
+            Assert.Same(frm.chkPrint, frm.ActiveControl)        ' its group takes its place
+            Assert.Equal(frm.txtRegi.TabIndex + 1, frm.txt返品元伝票日付.TabIndex)
+
+            Dim frmRestart As frmH0501MT = TestForm.Open()
+            Try
+                Assert.False(frmRestart.txtBiko.TabStop)
+                Assert.True(frmRestart.txtTenpo.TabIndex < frmRestart.cboKUBUN.TabIndex)
+            Finally
+                TestForm.Close(frmRestart)
+            End Try
         Finally
             IO.File.WriteAllText(strFile, strSaved)
         End Try
