@@ -368,6 +368,7 @@ Public Class frmH0501MTTest
     Public Sub 商品緊急登録_新しい商品を登録して明細に入れる()
         TestForm.Header(frm, 1, 1, 0, 20261210, 511)
         frm.mrsMeisai.CurrentCellPosition = New GrapeCity.Win.MultiRow.CellPosition(0, "JAN")
+        TestForm.Run(frm, "frmH0501MT_KeyDown", frm, New KeyEventArgs(Keys.ShiftKey))     ' Shift+F9
         TestForm.Dialog(Of Frm商品緊急登録.Frm商品緊急登録)(Sub() TestForm.Key(frm, 21),
             Sub(dlg)
                 Dim txt = dlg.Controls.OfType(Of TextBox)().ToList()
@@ -382,6 +383,13 @@ Public Class frmH0501MTTest
         Assert.Equal(550D, CDec(dtb.Rows(0)("UKINS")))
         Assert.Equal(CLng(dtb.Rows(0)("CD")), gudtMeisai(1).lngJAN)
         Assert.Equal("KOSU", frm.mrsMeisai.CurrentCell.Name)
+        Assert.Equal("緊急の商品", frm.mrsMeisai(0, "JAN_NM").Value)     ' the line reads the new product
+        Assert.Equal(20, gudtMeisai(1).intBUMON)
+        Assert.Equal("500", frm.mrsMeisai(0, "HKIN").DisplayText)
+
+        TestForm.Cell(frm, 0, "KOSU", "2")
+        Assert.Equal("2", frm.lblTkosu.Text)
+        Assert.Equal("1,000", frm.lblTURkei.Text)
     End Sub
 
 End Class

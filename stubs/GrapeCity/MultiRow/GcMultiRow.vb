@@ -1,8 +1,9 @@
 ' Stand-in for GrapeCity MultiRow: GcMultiRow, the grid. Each row is a copy of the template's row,
 ' its cells laid out as the template places them. A selectable numeric cell is edited in a
-' NumericUpDownEditingControl over it; leaving the cell raises CellValidating (Cancel keeps the edit
-' open) before the value is taken; Enter (a short-cut key) moves to the next selectable cell, and to
-' the next row at the row's end; a check box cell raises CellContentClick.
+' NumericUpDownEditingControl over it; leaving the cell (by key, click or code) raises
+' CellValidating (Cancel keeps it current) before the value is taken; Enter (a short-cut key) moves
+' to the next selectable cell, and to the next row at the row's end; a check box cell raises
+' CellContentClick.
 Namespace GrapeCity.Win.MultiRow
     Public Class GcMultiRow
         Inherits Control
@@ -98,12 +99,13 @@ Namespace GrapeCity.Win.MultiRow
             End Get
         End Property
 
-        ''' <summary>Setting it takes the value being edited and moves to the cell.</summary>
+        ''' <summary>Setting it validates the cell left, takes its value and moves to the cell.</summary>
         Public Property CurrentCellPosition As CellPosition
             Get
                 Return New CellPosition(mintCurrentRow, mstrCurrentCell)
             End Get
             Set(value As CellPosition)
+                If Not (value.RowIndex = mintCurrentRow AndAlso value.CellName = mstrCurrentCell) AndAlso Not fncValidate() Then Return
                 EndEdit()
                 subMoveTo(value.RowIndex, value.CellName)
             End Set
@@ -134,11 +136,12 @@ Namespace GrapeCity.Win.MultiRow
             Invalidate()
         End Sub
 
-        ''' <summary>Raises CellValidating for the cell being edited; False when it is cancelled.
-        ''' The value is taken unless the handler took it already (EndEdit).</summary>
-        Private Function fncValidate() As Boolean
-            If Not mobjEditor.Visible OrElse CurrentCell Is Nothing Then Return True
-            Dim e As New CellValidatingEventArgs(mintCurrentRow, mstrCurrentCell, mobjEditor.Text)
+        ''' <summary>Raises CellValidating for the current cell (blnEditOnly: only while it is being
+        ''' edited); False when it is cancelled. The value is taken unless the handler took it
+        ''' already (EndEdit).</summary>
+        Private Function fncValidate(Optional blnEditOnly As Boolean = False) As Boolean
+            If CurrentCell Is Nothing OrElse (blnEditOnly AndAlso Not mobjEditor.Visible) Then Return True
+            Dim e As New CellValidatingEventArgs(mintCurrentRow, mstrCurrentCell, If(mobjEditor.Visible, mobjEditor.Text, CurrentCell.DisplayText))
             RaiseEvent CellValidating(Me, e)
             If e.Cancel Then Return False
             EndEdit()
@@ -246,6 +249,12 @@ Namespace GrapeCity.Win.MultiRow
             End If
         End Sub
 
+        ''' <summary>The focus given back to the grid (after a dialog) goes on to the cell being edited.</summary>
+        Protected Overrides Sub OnGotFocus(e As EventArgs)
+            MyBase.OnGotFocus(e)
+            If mobjEditor.Visible Then mobjEditor.Focus()
+        End Sub
+
         Protected Overrides Sub OnMouseDown(e As MouseEventArgs)
             MyBase.OnMouseDown(e)
             Focus()
@@ -266,7 +275,7 @@ Namespace GrapeCity.Win.MultiRow
         ''' <summary>Leaving the grid takes the value being edited, when it passes CellValidating.</summary>
         Protected Overrides Sub OnValidating(e As System.ComponentModel.CancelEventArgs)
             MyBase.OnValidating(e)
-            If Not fncValidate() Then e.Cancel = True
+            If Not fncValidate(True) Then e.Cancel = True
         End Sub
 
 #Region "Layout and drawing"
