@@ -4,17 +4,11 @@ Imports Npgsql
 
 Namespace Oracle.DataAccess.Client
     Public Class OracleConnection
-        Implements IDisposable
-
         Friend ReadOnly Connection As NpgsqlConnection
         Friend Transaction As OracleTransaction
 
         Public Sub New()
             Connection = New NpgsqlConnection()
-        End Sub
-
-        Public Sub New(connectionString As String)
-            Connection = New NpgsqlConnection(connectionString)
         End Sub
 
         Public Property ConnectionString As String
@@ -48,9 +42,5 @@ Namespace Oracle.DataAccess.Client
             Transaction = New OracleTransaction(Me, Connection.BeginTransaction())
             Return Transaction
         End Function
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            Connection.Dispose()
-        End Sub
     End Class
 End Namespace

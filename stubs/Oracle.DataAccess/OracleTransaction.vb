@@ -3,8 +3,6 @@ Imports Npgsql
 
 Namespace Oracle.DataAccess.Client
     Public Class OracleTransaction
-        Implements IDisposable
-
         Private ReadOnly mobjConnection As OracleConnection
         Friend ReadOnly Transaction As NpgsqlTransaction
 
@@ -22,11 +20,6 @@ Namespace Oracle.DataAccess.Client
             If Transaction.Connection Is Nothing Then Return
             Transaction.Rollback()
             mobjConnection.Transaction = Nothing
-        End Sub
-
-        Public Sub Dispose() Implements IDisposable.Dispose
-            Transaction.Dispose()
-            If mobjConnection.Transaction Is Me Then mobjConnection.Transaction = Nothing
         End Sub
     End Class
 End Namespace

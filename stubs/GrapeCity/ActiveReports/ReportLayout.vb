@@ -95,7 +95,7 @@ Namespace GrapeCity.ActiveReports
             If mintRow >= 0 Then subCloseGroups(intLevel)
             For k = intLevel To mlstHeader.Count - 1
                 Dim hdr = mlstHeader(k)
-                If mpage Is Nothing OrElse ((hdr.NewPage = NewPage.Before OrElse hdr.NewPage = NewPage.BeforeAfter) AndAlso mintRow >= 0) OrElse
+                If mpage Is Nothing OrElse (hdr.NewPage = NewPage.Before AndAlso mintRow >= 0) OrElse
                    msngY + hdr.Height > msngBodyBottom Then subNewPage(k)
                 mlstKey.Add(fncKey(hdr, intRow))
                 mlstGroupStart.Add(mrpt.Document.Pages.Count - 1)
@@ -108,7 +108,7 @@ Namespace GrapeCity.ActiveReports
                 If mpage Is Nothing OrElse mblnBreak OrElse msngY + mdetail.Height > msngBodyBottom Then subNewPage(mlstHeader.Count)
                 mblnBreak = False
                 subRender(mdetail, intRow)
-                mblnBreak = (mdetail.NewPage = NewPage.After OrElse mdetail.NewPage = NewPage.BeforeAfter)
+                mblnBreak = (mdetail.NewPage = NewPage.After)
             End If
         End Sub
 
@@ -183,7 +183,7 @@ Namespace GrapeCity.ActiveReports
                         subDrawLine(lin.X1, msngY + lin.Y1, lin.X2, msngY + lin.Y2, lin.LineWeight)
                     Case TypeOf ctl Is Picture
                         Dim pic = DirectCast(ctl, Picture)
-                        Dim img = TryCast(If(pic.DataField = "" OrElse mdtb Is Nothing OrElse Not mdtb.Columns.Contains(pic.DataField), pic.Image, mdtb.Rows(intRow)(pic.DataField)), Image)
+                        Dim img = If(mdtb Is Nothing OrElse Not mdtb.Columns.Contains(pic.DataField), Nothing, TryCast(mdtb.Rows(intRow)(pic.DataField), Image))
                         Dim rectInch As New RectangleF(msngLeft + pic.Left, msngTop + sngTop, pic.Width, pic.Height)
                         If img IsNot Nothing Then mpage.Drawings.Add(Sub(g, u) g.DrawImage(img, rectInch.X * u, rectInch.Y * u, rectInch.Width * u, rectInch.Height * u))
                     Case TypeOf ctl Is Shape

@@ -101,15 +101,10 @@ Namespace GrapeCity.ActiveReports
     End Class
 
     Public Module PrintExtension
-        ''' <summary>Prints the document's pages (after the print dialog when showPrintDialog).</summary>
+        ''' <summary>Prints the document's pages.</summary>
         <Extension()>
         Public Function Print(document As SectionDocument, showPrintDialog As Boolean, showPrintProgressDialog As Boolean, usePrintingThread As Boolean) As Boolean
             document.Printer.Document = document
-            If showPrintDialog Then
-                Using dlg As New PrintDialog With {.Document = document.Printer, .AllowSomePages = True}
-                    If dlg.ShowDialog() <> DialogResult.OK Then Return False
-                End Using
-            End If
             If document.Pages.Count = 0 Then Return False
             document.Printer.Print()
             Return True
@@ -118,15 +113,9 @@ Namespace GrapeCity.ActiveReports
 End Namespace
 
 Namespace DDCssLib
-    ''' <summary>A named style of the report's style sheet.</summary>
+    ''' <summary>A named style of the report's style sheet (the layout draws with each field's own style).</summary>
     Public Class StyleSheetRule
         Public Sub New(cssText As String, name As String, Optional parentName As String = Nothing)
-            Me.CssText = cssText
-            Me.Name = name
-            Me.ParentName = parentName
         End Sub
-        Public ReadOnly Property CssText As String
-        Public ReadOnly Property Name As String
-        Public ReadOnly Property ParentName As String
     End Class
 End Namespace

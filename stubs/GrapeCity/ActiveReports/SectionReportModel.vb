@@ -5,7 +5,6 @@ Namespace GrapeCity.ActiveReports.SectionReportModel
         None = 0
         Before = 1
         After = 2
-        BeforeAfter = 3
     End Enum
 
     Public Enum GroupKeepTogether
@@ -67,14 +66,12 @@ Namespace GrapeCity.ActiveReports.SectionReportModel
         Public Property SummaryGroup As String
         Public Property SummaryRunning As SummaryRunning
         Public Property SummaryType As SummaryType
-        Public Property Value As Object
     End Class
 
-    ''' <summary>An image, from its DataField (an Image column) or Image.</summary>
+    ''' <summary>An image, from its DataField (an Image column).</summary>
     Public Class Picture
         Inherits ARControl
         Public Property DataField As String = ""
-        Public Property Image As Image
     End Class
 
     Public Class Line
