@@ -34,8 +34,8 @@ Friend Module TestForm
     End Sub
 
     ''' <summary>Calls a private member of the form.</summary>
-    Friend Function Run(frm As frmH0501MT, strName As String, ParamArray args() As Object) As Object
-        Dim mi = GetType(frmH0501MT).GetMethods(BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).
+    Friend Function Run(frm As Form, strName As String, ParamArray args() As Object) As Object
+        Dim mi = frm.GetType().GetMethods(BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).
             First(Function(m) m.Name = strName AndAlso m.GetParameters().Length = args.Length)
         Return mi.Invoke(frm, args)
     End Function

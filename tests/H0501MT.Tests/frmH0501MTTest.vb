@@ -11,6 +11,16 @@ Public Class frmH0501MTTest
     End Sub
 
     <Fact>
+    Public Sub 起動_ヘッダーとマスターのコンボを表示する()
+        Assert.Equal({"売上伝票入力", "H0501MT", "1", "1", "1001", "佐藤 一郎"},
+                     {frm.CntHP.mcntHP_NAME(0), frm.CntHP.mcntHP_NAME(1), frm.CntHP.mcntHP_NAME(4), frm.CntHP.mcntHP_NAME(6), frm.CntHP.mcntHP_NAME(8), frm.CntHP.mcntHP_NAME(9)})
+        Assert.Equal({"本店", "駅前店"}, frm.cboTenpo.Items.Cast(Of Object)().Select(Function(o) frm.cboTenpo.GetItemText(o)).ToArray())
+        Assert.Equal({"佐藤 一郎", "田中 花子"}, frm.cboTanto.Items.Cast(Of Object)().Select(Function(o) frm.cboTanto.GetItemText(o)).ToArray())
+        Assert.Contains("法人", frm.cbo客層.Items.Cast(Of Object)().Select(Function(o) frm.cbo客層.GetItemText(o)))
+        Assert.Equal("本店", frm.lblTenpoNM.Text)
+    End Sub
+
+    <Fact>
     Public Sub 新規_商品行と部門行を登録し取消行は登録しない()
         TestForm.Header(frm, 1, 1, 1001, 20261210, 501)
         TestForm.Cell(frm, 0, "JAN", "4901234567900")

@@ -1,3 +1,4 @@
+Imports System.Text.RegularExpressions
 Imports Xunit
 
 ''' <summary>Printing from the sales-slip screen: preview, quick print, 印刷ｸﾘｱ and the print tables.</summary>
@@ -5,6 +6,8 @@ Public Class frmH0501MT印刷Test
     Implements IDisposable
 
     Private ReadOnly frm As frmH0501MT = TestForm.Open()
+    ''' <summary>The PDFs the printer queue has written before.</summary>
+    Private ReadOnly mlstPDF As New List(Of String)(IO.Directory.GetFiles(IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")))
 
     Public Sub Dispose() Implements IDisposable.Dispose
         TestForm.Close(frm)
@@ -22,6 +25,23 @@ Public Class frmH0501MT印刷Test
         Return TestForm.Query("SELECT * FROM URTZT WHERE DKUBN = 0 AND DATA13 = 1 AND DELDATE = 0 AND DENP = " & intDenp.ToString()).Rows.Count > 0
     End Function
 
+    ''' <summary>The text of the next PDF the printer queue writes.</summary>
+    Private Function fncPrintedText() As String
+        Dim strDir As String = IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")
+        For i = 1 To 60
+            Dim strFile As String = IO.Directory.GetFiles(strDir).FirstOrDefault(Function(f) Not mlstPDF.Contains(f))
+            If strFile IsNot Nothing AndAlso New IO.FileInfo(strFile).Length > 0 Then
+                Threading.Thread.Sleep(500)                  ' the writer finishes the file
+                mlstPDF.Add(strFile)
+                Using p = Process.Start(New ProcessStartInfo("pdftotext", """" & strFile & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True})
+                    Return p.StandardOutput.ReadToEnd()
+                End Using
+            End If
+            Threading.Thread.Sleep(500)
+        Next
+        Return ""
+    End Function
+
     ''' <summary>The print table of the waiting slips, as F9 builds it.</summary>
     Private Function fncPrintTable() As DataTable
         Dim dtb As New DataTable
@@ -30,36 +50,46 @@ Public Class frmH0501MT印刷Test
         Return dtb
     End Function
 
-    <Fact>
-    Public Sub 印刷_待ちの伝票を納品書でプレビューし印刷済にする()
-        subSave(601)
-        Assert.True(fncWaiting(601))
-
-        Dim intPages As Integer
+    <Theory>
+    <InlineData(0, "売上伝票", 1, True)>
+    <InlineData(1, "上記正に領収いたしました", 1, True)>
+    <InlineData(3, "請求書(控)", 3, True)>
+    <InlineData(4, "納品書", 1, False)>
+    <InlineData(5, "売上伝票", 1, False)>
+    <InlineData(6, "入力担当", 3, False)>
+    <InlineData(7, "税込対象額", 3, False)>
+    Public Sub 印刷_待ちの伝票を様式の帳票でプレビューし印刷して印刷済にする(intMode As Integer, strText As String, intPages As Integer, blnLandscape As Boolean)
+        TestForm.Messages(Sub() TestForm.Key(frm, 15), DialogResult.Yes)        ' only this slip waits
+        gintPrintMode = intMode
+        subSave(610 + intMode)
+        Dim frmView As frmViewH0501 = Nothing
+        Dim viewer As GrapeCity.ActiveReports.Viewer.Win.Viewer = Nothing
         TestForm.Dialog(Of frmViewH0501)(Sub() TestForm.Key(frm, 9),
             Sub(dlg)
-                intPages = dlg.Viewer1.Document.Pages.Count
-                dlg.DialogResult = DialogResult.Yes
+                frmView = dlg
+                If intMode = 1 Then TestForm.Run(dlg, "frmVieW_KeyDown", dlg, New KeyEventArgs(Keys.F10))    ' the receipt
+                viewer = If(dlg.Viewer1.Visible, dlg.Viewer1, dlg.Viewer2)
+                TestForm.Dialog(Of Form)(Sub() TestForm.Run(dlg, "frmVieW_KeyDown", dlg, New KeyEventArgs(Keys.F9)),
+                    Sub(f)
+                        If f.Text = "Print" Then f.Controls.OfType(Of Button)().First(Function(b) b.Text = "OK").PerformClick()
+                    End Sub)
             End Sub)
+        frmView.Dispose()                                    ' the next preview is built for its own mode
 
-        Assert.True(intPages >= 1)
-        Assert.False(fncWaiting(601))
+        Assert.Equal(intPages, viewer.Document.Pages.Count)
+        Assert.Equal(blnLandscape, viewer.Document.Printer.Landscape)
+        Dim strPrinted As String = Regex.Replace(fncPrintedText(), "\s", "")
+        Assert.Contains(strText, strPrinted)                 ' the layout
+        Assert.Contains((610 + intMode).ToString(), strPrinted)
+        Assert.False(fncWaiting(610 + intMode))
     End Sub
 
     <Fact>
     Public Sub 即時印刷_登録と同時にPDFの待ち行列へ印刷する()
         gintPrintMode = 14
-        Dim dtmStart As Date = Now.AddSeconds(-1)
         subSave(602)
 
-        Dim lstNew As New List(Of String)
-        For i = 1 To 60
-            lstNew = IO.Directory.GetFiles(IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF")).
-                Where(Function(f) IO.File.GetLastWriteTime(f) >= dtmStart).ToList()
-            If lstNew.Count > 0 Then Exit For
-            Threading.Thread.Sleep(500)
-        Next
-        Assert.NotEmpty(lstNew)
+        Assert.Contains("602", Regex.Replace(fncPrintedText(), "\s", ""))
     End Sub
 
     <Fact>

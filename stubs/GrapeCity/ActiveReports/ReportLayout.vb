@@ -96,7 +96,7 @@ Namespace GrapeCity.ActiveReports
             For k = intLevel To mlstHeader.Count - 1
                 Dim hdr = mlstHeader(k)
                 If mpage Is Nothing OrElse (hdr.NewPage = NewPage.Before AndAlso mintRow >= 0) OrElse
-                   msngY + hdr.Height > msngBodyBottom Then subNewPage(k)
+                   msngY + hdr.Height > msngBodyBottom Then subNewPage(k, intRow)
                 mlstKey.Add(fncKey(hdr, intRow))
                 mlstGroupStart.Add(mrpt.Document.Pages.Count - 1)
                 If k = 0 Then mdicGroupPage(mpage) = mlstGroupStart(0)
@@ -105,7 +105,7 @@ Namespace GrapeCity.ActiveReports
             mintRow = intRow
             mdetail?.RaiseFormat()
             If mdetail IsNot Nothing Then
-                If mpage Is Nothing OrElse mblnBreak OrElse msngY + mdetail.Height > msngBodyBottom Then subNewPage(mlstHeader.Count)
+                If mpage Is Nothing OrElse mblnBreak OrElse msngY + mdetail.Height > msngBodyBottom Then subNewPage(mlstHeader.Count, intRow)
                 mblnBreak = False
                 subRender(mdetail, intRow)
                 mblnBreak = (mdetail.NewPage = NewPage.After)
@@ -132,15 +132,16 @@ Namespace GrapeCity.ActiveReports
             subEndPage()
         End Sub
 
-        ''' <summary>Ends the page and starts the next, repeating the open groups' headers (up to intLevels).</summary>
-        Private Sub subNewPage(intLevels As Integer)
+        ''' <summary>Ends the page and starts the next, its page header with the row that opens it
+        ''' (intRow, else the last), repeating the open groups' headers (up to intLevels).</summary>
+        Private Sub subNewPage(intLevels As Integer, Optional intRow As Integer = -1)
             subEndPage()
             mpage = New Page With {.Width = msngWidth, .Height = msngHeight}
             mrpt.Document.Pages.Add(mpage)
             mdicGroupPage(mpage) = If(mlstGroupStart.Count > 0, mlstGroupStart(0), mrpt.Document.Pages.Count - 1)
             msngY = 0
             mlstCross.Clear()
-            If mpageHeader IsNot Nothing Then subRender(mpageHeader, Math.Max(mintRow, 0))
+            If mpageHeader IsNot Nothing Then subRender(mpageHeader, If(intRow >= 0, intRow, Math.Max(mintRow, 0)))
             For k = 0 To Math.Min(intLevels, mlstKey.Count) - 1
                 If mlstHeader(k).RepeatStyle <> RepeatStyle.None Then subRender(mlstHeader(k), mintRow)
             Next

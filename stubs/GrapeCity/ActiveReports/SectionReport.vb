@@ -64,14 +64,9 @@ Namespace GrapeCity.ActiveReports
         Friend Document As SectionDocument
         Private mintPage As Integer
 
+        ''' <summary>Landscape pages go onto the paper turned a quarter (Mono's printing of a landscape
+        ''' job turns only its first page).</summary>
         Public Property Landscape As Boolean
-            Get
-                Return DefaultPageSettings.Landscape
-            End Get
-            Set(value As Boolean)
-                DefaultPageSettings.Landscape = value
-            End Set
-        End Property
 
         Public Property PrinterName As String
             Get
@@ -92,8 +87,15 @@ Namespace GrapeCity.ActiveReports
             Dim intLast As Integer = Document.Pages.Count - 1
             If PrinterSettings.PrintRange = PrintRange.SomePages Then intLast = Math.Min(intLast, PrinterSettings.ToPage - 1)
             If mintPage <= intLast Then
+                Dim page As Page = Document.Pages(mintPage)
+                Dim state = e.Graphics.Save()
                 e.Graphics.PageUnit = GraphicsUnit.Point
-                Document.Pages(mintPage).Draw(e.Graphics, 72)
+                If page.Width > page.Height Then
+                    e.Graphics.TranslateTransform(e.PageBounds.Width * 0.72F, 0)
+                    e.Graphics.RotateTransform(90)
+                End If
+                page.Draw(e.Graphics, 72)
+                e.Graphics.Restore(state)
             End If
             mintPage += 1
             e.HasMorePages = mintPage <= intLast
