@@ -242,14 +242,11 @@ Namespace GrapeCity.Win.MultiRow
 
         Protected Overrides Sub OnEnter(e As EventArgs)
             MyBase.OnEnter(e)
-            If mobjEditor.Visible Then
-                mobjEditor.Focus()
-            ElseIf CurrentRow Is Nothing AndAlso Rows.Count > 0 Then
-                subMoveTo(0, fncStops(0).Select(Function(c) c.Name).FirstOrDefault())
-            End If
+            If CurrentRow Is Nothing AndAlso Rows.Count > 0 Then subMoveTo(0, fncStops(0).Select(Function(c) c.Name).FirstOrDefault())
         End Sub
 
-        ''' <summary>The focus given back to the grid (after a dialog) goes on to the cell being edited.</summary>
+        ''' <summary>The focus the grid gets (on entering it, or given back after a dialog) goes on to the
+        ''' cell being edited.</summary>
         Protected Overrides Sub OnGotFocus(e As EventArgs)
             MyBase.OnGotFocus(e)
             If mobjEditor.Visible Then mobjEditor.Focus()
