@@ -99,12 +99,12 @@ Partial Public Class frmH0501MT
     ''' ヘッダーの最初の項目(タブ順で入力できるもの)にフォーカスを移す
     ''' </summary>
     Private Sub subSetFocus_KeyControl()
-        Dim ctrlFirst As Control = Nothing
+        Dim intFirst As Integer = 0
         For i As Integer = 1 To C_MAX_項目
             Dim ctrl As Control = mctrlKey(i)
-            If ctrl.Enabled AndAlso ctrl.Visible AndAlso ctrl.TabStop AndAlso (ctrlFirst Is Nothing OrElse fncKeyTabControl(i).TabIndex < fncKeyTabControl(CInt(ctrlFirst.Tag)).TabIndex) Then ctrlFirst = ctrl
+            If ctrl.Enabled AndAlso ctrl.Visible AndAlso ctrl.TabStop AndAlso (intFirst = 0 OrElse fncKeyTabControl(i).TabIndex < fncKeyTabControl(intFirst).TabIndex) Then intFirst = i
         Next
-        If ctrlFirst IsNot Nothing Then ctrlFirst.Focus()
+        If intFirst > 0 Then mctrlKey(intFirst).Focus()
     End Sub
 
     ''' <summary>
