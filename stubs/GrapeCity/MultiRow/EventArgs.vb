@@ -38,6 +38,8 @@ Namespace GrapeCity.Win.MultiRow
 
         Friend Sub New(grid As GcMultiRow)
             mobjGrid = grid
+            ' Mono's NumericUpDown keeps the double-clicks on its text to the text box.
+            AddHandler Controls.OfType(Of TextBox)().First().DoubleClick, Sub(sender, e) OnDoubleClick(e)
         End Sub
 
         Protected Overrides Function ProcessDialogKey(keyData As Keys) As Boolean
