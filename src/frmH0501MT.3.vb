@@ -537,7 +537,7 @@ Partial Public Class frmH0501MT
         gobjURTZ.mudtT = modH0501MT.gudtGoukei
         With gobjURTZ
             .mintTNMTNO = modH0501MT.gintIni端末
-            .mlngTANTO = CType(Me.txtTanto.Text, Long)
+            .mlngTANTO = modMyTool.fncCheck_CLng(Me.txtTanto.Text)
             .mintKaisya = modH0501MT.gintIni会社
             .mstrPGMID = modH0501MT.gstrPGMID
 

@@ -178,7 +178,7 @@ Partial Public Class frmH0501MT
             gobjKmf.mintKaisya = gintIni会社
             ' A code found in the customer master stores its internal key; otherwise the entered
             ' code is the key. lngCCD always holds the entered code.
-            If gobjKmf.fncGetByCCD(CType(txt顧客.Text, Long)) = True Then
+            If gobjKmf.fncGetByCCD(modMyTool.fncCheck_CLng(txt顧客.Text)) = True Then
                 .mudtKey.lngKYAKU = gobjKmf.mudtKMF(0).mlngCD       '顧客マスターの内部キー
             Else
                 .mudtKey.lngKYAKU = modMyTool.fncCheck_CLng(txt顧客.Text)
@@ -211,7 +211,7 @@ Partial Public Class frmH0501MT
             decSumSKEIANBN += racio
             gudtMeisai(intMLine).decSKEIANBN = racio
 
-            If racio > MaxSKEIANBN Then
+            If intMaxSKEIANBN_Line = 0 OrElse racio > MaxSKEIANBN Then
                 intMaxSKEIANBN_Line = intMLine
                 MaxSKEIANBN = racio
             End If
@@ -361,7 +361,7 @@ Partial Public Class frmH0501MT
                     udt売上バラ.intBGYO = gobjSETMF.mudtSETMF(intJLine).mintGYO    '番号行
 
                     'シェア変数より設定
-                    udt売上バラ.lngTANTO = txtTanto.Text
+                    udt売上バラ.lngTANTO = modMyTool.fncCheck_CLng(txtTanto.Text)
 
                     'マスター、または職変より取得
                     udt売上バラ.intSIIRE = gobjSYOHN.mudtSYOHN(0).mintSIIRE  '仕入先ｺｰﾄﾞ

@@ -48,6 +48,12 @@ Public Class frmH0501MTTest
         Assert.Equal(833D, CDec(dtbT.Rows(0)("DATA3")))          ' 758 and 10% tax 75
         Assert.Equal(1, CInt(dtbT.Rows(1)("DKUBN")))             ' 全現金
         Assert.Equal(833D, CDec(dtbT.Rows(1)("DATA1")))
+
+        TestForm.Header(frm, 1, 1, 0, 20261210, 509)
+        frm.txt顧客.Text = ""                                ' the customer left empty
+        TestForm.Cell(frm, 0, "JAN", "4901234567900")
+        TestForm.Key(frm, 12)
+        Assert.Equal(1, TestForm.Query("SELECT * FROM URTZM WHERE DENP = 509 AND DELDATE = 0").Rows.Count)
     End Sub
 
     <Fact>
@@ -173,6 +179,15 @@ Public Class frmH0501MTTest
         Assert.Equal(60D, CDec(dtbM.Rows(0)("SKEIANBN")))
         Assert.Equal(30D, CDec(dtbM.Rows(1)("SKEIANBN")))
         Assert.Equal(240D, CDec(dtbM.Rows(0)("URKEI")))
+
+        TestForm.Header(frm, 1, 1, 0, 20261210, 510)
+        TestForm.Cell(frm, 0, "JAN", "4901234567917")      ' 150
+        TestForm.Cell(frm, 1, "JAN", "4901234567917")      ' 150
+        TestForm.Cell(frm, 2, "JAN", "4901234567900")      ' 100
+        frm.txt小計値引.Text = "1"                           ' every share rounds to 0
+        TestForm.Run(frm, "txt小計値引_LostFocus", frm.txt小計値引, EventArgs.Empty)
+        TestForm.Key(frm, 12)
+        Assert.Equal(1D, CDec(TestForm.Query("SELECT SUM(SKEIANBN) FROM URTZM WHERE DENP = 510 AND DELDATE = 0").Rows(0)(0)))
     End Sub
 
     <Fact>
@@ -224,6 +239,18 @@ Public Class frmH0501MTTest
         Assert.Equal(248D, CDec(dtbT.Rows(2)("DATA1")))
         Assert.Equal(2D, CDec(dtbT.Rows(3)("DATA1")))       ' the promotion picked
         Assert.Equal(70D, CDec(TestForm.Query("SELECT SUM(SKEIANBN) FROM URTZM WHERE DENP = 507 AND DELDATE = 0").Rows(0)(0)))
+    End Sub
+
+    <Fact>
+    Public Sub 会計_担当者が空でもセット商品を構成品に分けて登録する()
+        TestForm.Header(frm, 1, 1, 0, 20261210, 511)
+        TestForm.Cell(frm, 0, "JAN", "4901234567924")      ' a set of two products
+        frm.txtTanto.Text = ""
+
+        TestForm.Dialog(Of frmTrackingPro)(Sub() TestForm.Dialog(Of frmH0501MT_会計)(Sub() TestForm.Key(frm, 5), Sub(dlg) dlg.sub決定()),
+                                           Sub(dlgPro) dlgPro.Close())
+
+        Assert.Equal(2, TestForm.Query("SELECT * FROM URTZM WHERE DENP = 511 AND BGYO > 0 AND DELDATE = 0").Rows.Count)
     End Sub
 
     <Fact>
