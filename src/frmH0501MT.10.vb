@@ -452,7 +452,7 @@ Partial Public Class frmH0501MT
                     Dim s As String = ctrl.Text
                     Dim idx As Integer = s.IndexOf("."c)
                     If idx >= 0 Then
-                        s = s.Substring(0, s.Length - idx)
+                        s = s.Substring(0, idx)
                     End If
                     s = s.Replace(",", "")
                     ' Digits, with commas removed, are compared with the character count of

@@ -159,8 +159,10 @@ Public Class frmViewH0501
                 Dim chk2 As CheckBox = CType(CType(Viewer1.Toolbar.ToolStrip.Items("chkReceipt"), ToolStripControlHost).Control, CheckBox)
                 If chk2.Checked = True Then
                     ' The receipt reuses the settings chosen in the slip's dialog, so it goes to
-                    ' the same printer without a second dialog.
+                    ' the same printer without a second dialog; a range that runs to the slip's
+                    ' last page runs to the receipt's last page.
                     Viewer2.Document.Printer.PrinterSettings = PrintDlgView.PrinterSettings
+                    If PrintDlgView.PrinterSettings.ToPage = PrintVIEw.Document.Pages.Count Then Viewer2.Document.Printer.PrinterSettings.ToPage = Viewer2.Document.Pages.Count
                     Viewer2.Document.Print(False, False, False)
                 End If
             End If

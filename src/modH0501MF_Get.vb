@@ -210,7 +210,7 @@ Module modH0501MF_Get
 
         ' NVL turns null codes into 0 and a null name into a space before they reach the typed
         ' columns.
-        strSQL &= " SELECT NVL(CCD, 0) AS CCD, NVL(NM, ' '), NVL(CD, 0) AS CD "
+        strSQL &= " SELECT NVL(CCD, 0) AS CCD, NVL(NM, ' ') AS NM, NVL(CD, 0) AS CD "
         strSQL &= " FROM KMF WHERE KAISYA = " & gintIni会社.ToString
         strSQL &= " ORDER BY CCD "
 
