@@ -625,6 +625,7 @@ Partial Public Class frmH0501MT
                     End If
                 End If
 
+                frm会計.Dispose()
                 frm会計 = Nothing
 
             Case FKEY.F6

@@ -378,6 +378,7 @@ Partial Public Class frmH0501MT
         CntFP.cntsubFP_Disp(5)                          '/* CkeyPanel再表示 */
 
         CntFP.Refresh()
+        Return True
 
     End Function
 #End Region
@@ -421,8 +422,9 @@ Partial Public Class frmH0501MT
         frm商品緊急登録.gintInTenpo = fncCheck_CInt(txtTenpo.Text)
 
         If frm商品緊急登録.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
-            Return frm商品緊急登録.SyohnCd
+            商品緊急登録Show = frm商品緊急登録.SyohnCd
         End If
+        frm商品緊急登録.Dispose()
 
     End Function
 #End Region

@@ -584,6 +584,7 @@ Partial Public Class frmH0501MT
                                 e.Handled = True 'イベントフラグ
                             End If
                         End If
+                        objEOS.Dispose()
                     End If
                 End If
 
@@ -617,6 +618,7 @@ Partial Public Class frmH0501MT
                         SelectionActions.MoveToNextCell.Execute(mrsMeisai)  'next Cell
                         e.Handled = True
                     End If
+                    SyouhinForm.Dispose()
                 End If
 
                 ' This is not an ElseIf: the cell name is read again after the JAN branch may
@@ -666,6 +668,7 @@ Partial Public Class frmH0501MT
                     CType(sender, NumericUpDownEditingControl).Value = SyouhinForm.mudtOutSYOHN(0).lngCD
                     SelectionActions.MoveToNextCell.Execute(mrsMeisai)  'next Cell
                 End If
+                SyouhinForm.Dispose()
 
             Case "BUMON" '関数の処理とまとめた
                 Dim intBUMONcd As Integer

@@ -80,6 +80,7 @@ Partial Public Class frmH0501MT
             ' ShowDialog blocks until the history is closed; Refresh then repaints the entry
             ' screen that was behind it.
             Call frmfrmFrm商品売上履歴.ShowDialog()
+            frmfrmFrm商品売上履歴.Dispose()
             Call Me.Refresh()
         End If
 
@@ -121,6 +122,7 @@ Partial Public Class frmH0501MT
             .intMyTenpo = CInt(Me.txtTenpo.Text)
         End With
         Call frmfrmFrm顧客売上履歴.ShowDialog()
+        frmfrmFrm顧客売上履歴.Dispose()
         Call Me.Refresh()
 
     End Sub
