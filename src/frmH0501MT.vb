@@ -72,9 +72,8 @@ Partial Public Class frmH0501MT
                 ' own store, and scopes the history to the store being processed.
                 .intSyohnTenpoLock = gintSyohnTenpoLock  '商品売上履歴用設定項目
                 .intSyoriTenpo = gintIni処理店舗 'コンボの1,2,3の処理実行時に必要
-                ' CInt throws if the store code box is empty or not numeric, so a store must be
-                ' entered before the history can open.
-                .intMyTenpo = CInt(Me.txtTenpo.Text)
+                ' An empty store code box gives store 0.
+                .intMyTenpo = fncCheck_CInt(Me.txtTenpo.Text)
 
             End With
             ' ShowDialog blocks until the history is closed; Refresh then repaints the entry
@@ -118,8 +117,8 @@ Partial Public Class frmH0501MT
             .lngCCD = lngCCD
             .intSyohnTenpoLock = gintSyohnTenpoLock
             .intSyoriTenpo = gintIni処理店舗 'コンボの1,2,3の処理実行時に必要
-            ' As with the product history, CInt throws on an empty or non-numeric store code.
-            .intMyTenpo = CInt(Me.txtTenpo.Text)
+            ' As with the product history, an empty store code box gives store 0.
+            .intMyTenpo = fncCheck_CInt(Me.txtTenpo.Text)
         End With
         Call frmfrmFrm顧客売上履歴.ShowDialog()
         frmfrmFrm顧客売上履歴.Dispose()

@@ -49,11 +49,11 @@ Public Class frmH0501MTTest
         Assert.Equal(1, CInt(dtbT.Rows(1)("DKUBN")))             ' 全現金
         Assert.Equal(833D, CDec(dtbT.Rows(1)("DATA1")))
 
-        TestForm.Header(frm, 1, 1, 0, 20261210, 509)
+        TestForm.Header(frm, 1, 1, 0, 20261210, 512)
         frm.txt顧客.Text = ""                                ' the customer left empty
         TestForm.Cell(frm, 0, "JAN", "4901234567900")
         TestForm.Key(frm, 12)
-        Assert.Equal(1, TestForm.Query("SELECT * FROM URTZM WHERE DENP = 509 AND DELDATE = 0").Rows.Count)
+        Assert.Equal(1, TestForm.Query("SELECT * FROM URTZM WHERE DENP = 512 AND DELDATE = 0").Rows.Count)
     End Sub
 
     <Fact>
@@ -180,14 +180,14 @@ Public Class frmH0501MTTest
         Assert.Equal(30D, CDec(dtbM.Rows(1)("SKEIANBN")))
         Assert.Equal(240D, CDec(dtbM.Rows(0)("URKEI")))
 
-        TestForm.Header(frm, 1, 1, 0, 20261210, 510)
+        TestForm.Header(frm, 1, 1, 0, 20261210, 513)
         TestForm.Cell(frm, 0, "JAN", "4901234567917")      ' 150
         TestForm.Cell(frm, 1, "JAN", "4901234567917")      ' 150
         TestForm.Cell(frm, 2, "JAN", "4901234567900")      ' 100
         frm.txt小計値引.Text = "1"                           ' every share rounds to 0
         TestForm.Run(frm, "txt小計値引_LostFocus", frm.txt小計値引, EventArgs.Empty)
         TestForm.Key(frm, 12)
-        Assert.Equal(1D, CDec(TestForm.Query("SELECT SUM(SKEIANBN) FROM URTZM WHERE DENP = 510 AND DELDATE = 0").Rows(0)(0)))
+        Assert.Equal(1D, CDec(TestForm.Query("SELECT SUM(SKEIANBN) FROM URTZM WHERE DENP = 513 AND DELDATE = 0").Rows(0)(0)))
     End Sub
 
     <Fact>
@@ -243,14 +243,14 @@ Public Class frmH0501MTTest
 
     <Fact>
     Public Sub 会計_担当者が空でもセット商品を構成品に分けて登録する()
-        TestForm.Header(frm, 1, 1, 0, 20261210, 511)
+        TestForm.Header(frm, 1, 1, 0, 20261210, 514)
         TestForm.Cell(frm, 0, "JAN", "4901234567924")      ' a set of two products
         frm.txtTanto.Text = ""
 
         TestForm.Dialog(Of frmTrackingPro)(Sub() TestForm.Dialog(Of frmH0501MT_会計)(Sub() TestForm.Key(frm, 5), Sub(dlg) dlg.sub決定()),
                                            Sub(dlgPro) dlgPro.Close())
 
-        Assert.Equal(2, TestForm.Query("SELECT * FROM URTZM WHERE DENP = 511 AND BGYO > 0 AND DELDATE = 0").Rows.Count)
+        Assert.Equal(2, TestForm.Query("SELECT * FROM URTZM WHERE DENP = 514 AND BGYO > 0 AND DELDATE = 0").Rows.Count)
     End Sub
 
     <Fact>
@@ -392,6 +392,7 @@ Public Class frmH0501MTTest
     <Fact>
     Public Sub 顧客売上履歴_顧客の売上を一覧する()
         frm.txt顧客.Text = "1002"
+        frm.txtTenpo.Text = ""                             ' the store box being retyped
         Dim intRows As Integer = -1
         TestForm.Dialog(Of Frm顧客売上履歴.mFrm顧客売上履歴)(Sub() TestForm.Key(frm, 20),
             Sub(dlg)
