@@ -25,7 +25,7 @@ Partial Public Class frmH0501MT
 
         CntFP.mcntFPstrMsg = "返品元伝票日付を設定してください。Homeｷｰ 又は ﾀﾞﾌﾞﾙｸﾘｯｸでｶﾚﾝﾀﾞｰ表示"
 
-        CntFP.cntsubFP_Disp(5)
+        CntFP.cntsubFP_Disp(FPDISP.MSG_ONLY)
     End Sub
 
     ' **********************************************************
@@ -49,7 +49,7 @@ Partial Public Class frmH0501MT
         ' A missing or non-numeric Tag makes CInt throw.
         CntFP.mcntFPstrMsg = gudt項目Data(CInt(DirectCast(sender, Control).Tag)).strMemo1
 
-        CntFP.cntsubFP_Disp(5)
+        CntFP.cntsubFP_Disp(FPDISP.MSG_ONLY)
 
         ' Exact type match, so a class derived from CheckBox is not highlighted. The orange is
         ' undone by chk_Leave.
@@ -499,7 +499,7 @@ Partial Public Class frmH0501MT
                     Me.CntFP.mcntFPstrMsg = "この行を削除する場合、チェックして下さい"
                 End If
         End Select
-        Me.CntFP.cntsubFP_Disp(5)
+        Me.CntFP.cntsubFP_Disp(FPDISP.MSG_ONLY)
     End Sub
 
     ''' <summary>

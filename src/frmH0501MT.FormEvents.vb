@@ -175,7 +175,7 @@ Partial Public Class frmH0501MT
         ' The wait message is shown and painted before fncInitDB, because the form cannot repaint
         ' while that call runs.
         CntFP.mcntFPstrMsg = " 初期情報を取得中・・・  しばらくお待ち下さい"
-        CntFP.cntsubFP_Disp(5)
+        CntFP.cntsubFP_Disp(FPDISP.MSG_ONLY)
 
         Call CntFP.Refresh()
 

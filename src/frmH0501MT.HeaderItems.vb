@@ -222,7 +222,7 @@ Partial Public Class frmH0501MT
 
     Private Sub txt小計値引_GotFocus(ByVal sender As Object, ByVal e As System.EventArgs) Handles txt小計値引.GotFocus
         CntFP.mcntFPstrMsg = "小計値引額を入力してください。"
-        CntFP.cntsubFP_Disp(5)
+        CntFP.cntsubFP_Disp(FPDISP.MSG_ONLY)
     End Sub
 
     Private Sub txt小計値引_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles txt小計値引.KeyDown

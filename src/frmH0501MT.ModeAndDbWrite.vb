@@ -33,16 +33,16 @@ Partial Public Class frmH0501MT
         '
         ' テキストファイル書き込み
         '
-        mXml画面定義.Xml区分 = fncMake1Line(modH0501MT.gudt項目Data(1))
-        mXml画面定義.Xml納品書印刷 = fncMake1Line(modH0501MT.gudt項目Data(2))
-        mXml画面定義.Xml店舗 = fncMake1Line(modH0501MT.gudt項目Data(3))
-        mXml画面定義.Xml顧客 = fncMake1Line(modH0501MT.gudt項目Data(4))
-        mXml画面定義.Xml客層 = fncMake1Line(modH0501MT.gudt項目Data(5))
-        mXml画面定義.Xml担当者 = fncMake1Line(modH0501MT.gudt項目Data(6))
-        mXml画面定義.Xml備考 = fncMake1Line(modH0501MT.gudt項目Data(7))
-        mXml画面定義.Xmlレジ番号 = fncMake1Line(modH0501MT.gudt項目Data(8))
-        mXml画面定義.Xml売上日付 = fncMake1Line(modH0501MT.gudt項目Data(9))
-        mXml画面定義.Xml伝票番号 = fncMake1Line(modH0501MT.gudt項目Data(10))
+        mXml画面定義.Xml区分 = fncMake1Line(modH0501MT.gudt項目Data(KeyCtrl.区分))
+        mXml画面定義.Xml納品書印刷 = fncMake1Line(modH0501MT.gudt項目Data(KeyCtrl.納品書印刷))
+        mXml画面定義.Xml店舗 = fncMake1Line(modH0501MT.gudt項目Data(KeyCtrl.店舗))
+        mXml画面定義.Xml顧客 = fncMake1Line(modH0501MT.gudt項目Data(KeyCtrl.顧客))
+        mXml画面定義.Xml客層 = fncMake1Line(modH0501MT.gudt項目Data(KeyCtrl.客層))
+        mXml画面定義.Xml担当者 = fncMake1Line(modH0501MT.gudt項目Data(KeyCtrl.担当者))
+        mXml画面定義.Xml備考 = fncMake1Line(modH0501MT.gudt項目Data(KeyCtrl.備考))
+        mXml画面定義.Xmlレジ番号 = fncMake1Line(modH0501MT.gudt項目Data(KeyCtrl.レジ番号))
+        mXml画面定義.Xml売上日付 = fncMake1Line(modH0501MT.gudt項目Data(KeyCtrl.売上日付))
+        mXml画面定義.Xml伝票番号 = fncMake1Line(modH0501MT.gudt項目Data(KeyCtrl.伝票番号))
         mXml画面定義.Xmlカーソル移動順 = modH0501MT.gintCursorOrderType
 
 
@@ -234,7 +234,7 @@ Partial Public Class frmH0501MT
         ' mblnERR_On stays True unless subTANTO_OK accepts the operator.
         mblnERR_On = True
         If Not mblnChk_Cancel Then
-            lngTANTO = CType(CntHP.mcntHP_NAME(8), Long)
+            lngTANTO = CType(CntHP.mcntHP_NAME(SEQ.担当者), Long)
             gobjTanto.mintKAISYA = gintIni会社
             gobjTanto.mlngCD = lngTANTO     'Entryした番号を渡す
             blnRtn = gobjTanto.fncTANTO_Check()   '->Entryした番号と一致する項目を探す
@@ -283,7 +283,7 @@ Partial Public Class frmH0501MT
     Private Sub subTANTO_OK(ByVal lngTANTO As Long)
 
 
-        CntHP.mcntHP_NAME(8) = lngTANTO.ToString()   'Pass Wordのｾｯﾄ
+        CntHP.mcntHP_NAME(SEQ.担当者) = lngTANTO.ToString()   'Pass Wordのｾｯﾄ
         CntHP.mcntHP_NAME(9) = gobjTanto.mstrTANTO_Name
         'XML対応
         modH0501MT.glngIni担当者 = lngTANTO
@@ -382,7 +382,7 @@ Partial Public Class frmH0501MT
         'URの戻値を編集
         Me.Cursor = Cursors.WaitCursor
         CntFP.mcntFPstrMsg = "データの更新中・・・"   'High Light のﾒｯｾｰｼﾞ
-        CntFP.cntsubFP_Disp(5)
+        CntFP.cntsubFP_Disp(FPDISP.MSG_ONLY)
 
         CntFP.Refresh()
 
@@ -393,7 +393,7 @@ Partial Public Class frmH0501MT
             MessageBox.Show(msg, "確認", MessageBoxButtons.OK, MessageBoxIcon.Warning)
 
             CntFP.mcntFPstrMsg = ""
-            CntFP.cntsubFP_Disp(5)
+            CntFP.cntsubFP_Disp(FPDISP.MSG_ONLY)
             Me.Cursor = Cursors.Default
 
             Return False
@@ -422,7 +422,7 @@ Partial Public Class frmH0501MT
 
             With modH0501MT.gudtGoukei(i)
                 .intGYO = i
-                .intDKUBN = 81
+                .intDKUBN = clsURTZ.enmT_DKUBN.Mobile_T
                 .DecDATA1 = modH0501MT.gintTrackingProCD
                 ' Kind 81 copies its amounts from row 1, so row 1 must already hold the slip
                 ' total. DATA7 is row 1's DATA3 less its DATA11. DATA8 and DATA9 are the
@@ -505,7 +505,7 @@ Partial Public Class frmH0501MT
 
         With modH0501MT.gudtGoukei(i)
             .intGYO = i
-            .intDKUBN = 83
+            .intDKUBN = clsURTZ.enmT_DKUBN.再発行_T
             ' DATA1 and DATA4 both take the return-source slip date. Non-numeric text in the date,
             ' store or register box is stored as whatever fncCheck_CInt returns for it.
             .DecDATA1 = CType(modMyTool.fncCheck_CInt(Me.txt返品元伝票日付.Text), Decimal)
@@ -565,7 +565,7 @@ Partial Public Class frmH0501MT
                             strMsg = strMsg & "                         処理を中止します。"
                             MessageBox.Show(strMsg, "確認", MessageBoxButtons.OK, MessageBoxIcon.Warning)
                             CntFP.mcntFPstrMsg = ""
-                            CntFP.cntsubFP_Disp(5)
+                            CntFP.cntsubFP_Disp(FPDISP.MSG_ONLY)
                             Me.Cursor = Cursors.Default
                             Return False
                         End If
@@ -627,7 +627,7 @@ Partial Public Class frmH0501MT
             End If
 
             CntFP.mcntFPstrMsg = strMsg
-            CntFP.cntsubFP_Disp(5)
+            CntFP.cntsubFP_Disp(FPDISP.MSG_ONLY)
 
             ' Quick print runs only when the print group is shown and the print mode is 10 or
             ' higher.
@@ -692,7 +692,7 @@ Partial Public Class frmH0501MT
             strMsg = "伝票番号 :   " & Me.txtDenp.Text & " の登録(削除)に失敗しました。"
             MessageBox.Show(strMsg, "確認", MessageBoxButtons.OK, MessageBoxIcon.Warning)
             CntFP.mcntFPstrMsg = ""
-            CntFP.cntsubFP_Disp(5)
+            CntFP.cntsubFP_Disp(FPDISP.MSG_ONLY)
         End If
 
         Me.Cursor = Cursors.Default

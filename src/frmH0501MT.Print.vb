@@ -20,7 +20,7 @@ Partial Public Class frmH0501MT
         Me.Cursor = Cursors.WaitCursor
 
         Me.CntFP.mcntFPstrMsg = " 印刷データ収集中・・・"
-        Me.CntFP.cntsubFP_Disp(5)
+        Me.CntFP.cntsubFP_Disp(FPDISP.MSG_ONLY)
         Me.CntFP.Refresh()
 
         ' The progress bar runs to 100: it reads 30 after fetching and 100 before the preview.
@@ -51,7 +51,7 @@ Partial Public Class frmH0501MT
         End If
         Me.CntFP.mcntFPintPbar(1) = 30
         Me.CntFP.mcntFPstrMsg = " 印刷処理・・・"
-        Me.CntFP.cntsubFP_Disp(6)
+        Me.CntFP.cntsubFP_Disp(FPDISP.PROGREBAR)
 
         '--------------------------------------------------
         ' リストの印刷
@@ -147,7 +147,7 @@ Partial Public Class frmH0501MT
         End If
 
         Me.CntFP.mcntFPintPbar(1) = 100
-        Me.CntFP.cntsubFP_Disp(6)
+        Me.CntFP.cntsubFP_Disp(FPDISP.PROGREBAR)
 
         '印刷実行----------------------------------------------------------
         If frmViewH0501.ShowDialog() = DialogResult.Yes Then
@@ -658,7 +658,7 @@ Partial Public Class frmH0501MT
         ' 更新SQL作成処理
         '--------------------------------------------------
         Me.CntFP.mcntFPstrMsg = " 印刷済フラグ更新中・・・"
-        Me.CntFP.cntsubFP_Disp(5)
+        Me.CntFP.cntsubFP_Disp(FPDISP.MSG_ONLY)
         Me.CntFP.Refresh()
 
         '会社・リモート接続のパラメータ情報が分かれているため、共有しＳＱＬ作成する。

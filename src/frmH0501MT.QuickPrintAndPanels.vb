@@ -254,7 +254,7 @@ Partial Public Class frmH0501MT
         Dim strSQLTax As String = fncMakeNowTaxSQL()    '/* ＳＱＬ文字列 */
 
         CntFP.mcntFPstrMsg = strMsg & " 印刷中・・・"    'FuncPanelのメッセージ
-        CntFP.cntsubFP_Disp(5)                          '/* CkeyPanel再表示 */
+        CntFP.cntsubFP_Disp(FPDISP.MSG_ONLY)                          '/* CkeyPanel再表示 */
         CntFP.Refresh()                                 '/* ファンクションパネルをRefresh */
 
         CntFP.mcntFPintPbar(0) = 100
@@ -280,7 +280,7 @@ Partial Public Class frmH0501MT
         If gobjURTZ.FncSQL_DataTable_EXEC(strSQLTax, dtSTax) < 0 Then Exit Function
 
         CntFP.mcntFPintPbar(1) = 30
-        CntFP.cntsubFP_Disp(6)                          '/* CkeyPanel再表示 */
+        CntFP.cntsubFP_Disp(FPDISP.PROGREBAR)                          '/* CkeyPanel再表示 */
 
         If Me.chkPrint.Checked = True Then
 
@@ -356,7 +356,7 @@ Partial Public Class frmH0501MT
             End If
         End If
         CntFP.mcntFPintPbar(1) = 50
-        CntFP.cntsubFP_Disp(6)                          '/* CkeyPanel再表示 */
+        CntFP.cntsubFP_Disp(FPDISP.PROGREBAR)                          '/* CkeyPanel再表示 */
 
         If chkReceipt.Checked = True Then
             ' In modes 3 and 6 gdtbPrint has already been replaced by the converted table, so the
@@ -373,9 +373,9 @@ Partial Public Class frmH0501MT
 
         CntFP.mcntFPintPbar(1) = 0
 
-        CntFP.cntsubFP_Disp(6)                          '/* CkeyPanel再表示 */
+        CntFP.cntsubFP_Disp(FPDISP.PROGREBAR)                          '/* CkeyPanel再表示 */
         CntFP.mcntFPstrMsg = strMsg & " 印刷処理完了"   'FuncPanelのメッセージ
-        CntFP.cntsubFP_Disp(5)                          '/* CkeyPanel再表示 */
+        CntFP.cntsubFP_Disp(FPDISP.MSG_ONLY)                          '/* CkeyPanel再表示 */
 
         CntFP.Refresh()
         Return True

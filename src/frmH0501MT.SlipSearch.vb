@@ -32,7 +32,7 @@ Partial Public Class frmH0501MT
         ' Default is the slip's own date. The first T record with intDKUBN 83 overrides it with
         ' DecDATA1 as an 8-digit number, e.g. 12345678 shows as "1234/56/78".
         For X = 1 To gobjURTZ.mudtT.Length - 1
-            If gobjURTZ.mudtT(X).intDKUBN = 83 Then
+            If gobjURTZ.mudtT(X).intDKUBN = clsURTZ.enmT_DKUBN.再発行_T Then
                 txt返品元伝票日付.Text = gobjURTZ.mudtT(X).DecDATA1.ToString("0000/00/00")
                 Exit For
             End If
@@ -117,13 +117,13 @@ Partial Public Class frmH0501MT
             '2008/12/08追加
             If genmMode = 処理Mode.変更 Then
                 ' A hidden box is always left unchecked, whatever the stored setting.
-                chkPrint.Checked = CBool(gudt項目Data(2).strNewSet) And chkPrint.Visible
-                chkReceipt.Checked = CBool(gudt項目Data(2).strNewSet) And chkReceipt.Visible
+                chkPrint.Checked = CBool(gudt項目Data(KeyCtrl.納品書印刷).strNewSet) And chkPrint.Visible
+                chkReceipt.Checked = CBool(gudt項目Data(KeyCtrl.納品書印刷).strNewSet) And chkReceipt.Visible
                 mrsMeisai.Focus()
             ElseIf genmMode = 処理Mode.削除 Then
                 '削除確認のフォーカス処理(09/11/10時点をもって、5以上の時に処理がおかしいので、変更をかける）
                 CntFP.mcntFPstrMsg = " F12実行で、この伝票を削除します。"
-                CntFP.cntsubFP_Disp(5)
+                CntFP.cntsubFP_Disp(FPDISP.MSG_ONLY)
                 ' In delete mode focus goes to the F12 key so deletion needs an explicit press.
                 CntFP.cntsubFP_Focus(12)
             End If

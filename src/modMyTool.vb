@@ -39,7 +39,7 @@ Module modMyTool
         Dim frmCalendar As New Form With {.Text = "カレンダー", .FormBorderStyle = FormBorderStyle.FixedDialog, .StartPosition = FormStartPosition.CenterParent,
             .MinimizeBox = False, .MaximizeBox = False, .ShowInTaskbar = False, .KeyPreview = True}
 
-        If Date.TryParseExact(fncCheck_CInt(CStr(txt.Text)).ToString("00000000"), "yyyyMMdd", Nothing, Globalization.DateTimeStyles.None, dtmDate) Then
+        If Date.TryParseExact(fncCheck_CInt(txt.Text).ToString("00000000"), "yyyyMMdd", Nothing, Globalization.DateTimeStyles.None, dtmDate) Then
             calDate.SetDate(dtmDate)
         End If
         frmCalendar.Controls.Add(calDate)
