@@ -355,9 +355,8 @@ Partial Public Class frmH0501MT
                 End If
 
                 Dim lngTUkin As Long
-                ' The net amount excludes both apportioned amounts: URKEI_N 1100, SKEIANBN 100 and
-                ' MIXANBN 0 give 1000.
-                lngTUkin = CLng(printDt.Rows(j).Item("URKEI_N")) - CLng(printDt.Rows(j).Item("SKEIANBN")) - CLng(printDt.Rows(j).Item("MIXANBN"))
+                ' URKEI_N is already net of both apportioned amounts, as the slip holds it.
+                lngTUkin = CLng(printDt.Rows(j).Item("URKEI_N"))
                 printDt.Rows(j).Item("UTANKA") = printDt.Rows(j).Item("URKINS")
                 printDt.Rows(j).Item("UKIN") = lngTUkin
                 ' This is the slip total less both taxes. For example, TURIAGE 1100 with TAX 100

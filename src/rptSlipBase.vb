@@ -63,8 +63,8 @@ Public MustInherit Class rptSlipBase
             Detail.Controls.AddRange(New ARControl() {
                 fncText("= FLG_NM = 0 ? BUMON_NM : JAN_NM", 0, 0.03F, sngWidth - 3.1F, 0.2F, C_STYLE),
                 fncText("KOSU", sngWidth - 3.0F, 0.03F, 0.9F, 0.2F, C_STYLE_RIGHT, "#,##0.##"),
-                fncText("= KOSU=0 ? URKIN_N : (URKEI_N-SKEIANBN-MIXANBN) /KOSU", sngWidth - 2.0F, 0.03F, 0.9F, 0.2F, C_STYLE_RIGHT, "#,##0"),
-                fncText("=URKEI_N-SKEIANBN-MIXANBN", sngWidth - 1.0F, 0.03F, 1.0F, 0.2F, C_STYLE_RIGHT, "#,##0"),
+                fncText("= KOSU=0 ? URKIN_N : URKEI_N /KOSU", sngWidth - 2.0F, 0.03F, 0.9F, 0.2F, C_STYLE_RIGHT, "#,##0"),
+                fncText("=URKEI_N", sngWidth - 1.0F, 0.03F, 1.0F, 0.2F, C_STYLE_RIGHT, "#,##0"),
                 New Line With {.X1 = 0, .X2 = sngWidth, .Y1 = 0.25F, .Y2 = 0.25F}})
         Else
             Detail.Height = 0

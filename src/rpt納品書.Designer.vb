@@ -212,7 +212,7 @@ Partial Public Class rpt納品書
         '
         'txtURKINS
         '
-        Me.txtURKINS.DataField = "= KOSU=0 ? URKIN_N : (URKEI_N-SKEIANBN-MIXANBN) /KOSU"
+        Me.txtURKINS.DataField = "= KOSU=0 ? URKIN_N : URKEI_N /KOSU"
         Me.txtURKINS.Height = 0.1574803!
         Me.txtURKINS.Left = 4.291338!
         Me.txtURKINS.Name = "txtURKINS"
@@ -224,7 +224,7 @@ Partial Public Class rpt納品書
         '
         'txtURKEIS
         '
-        Me.txtURKEIS.DataField = "=URKEI_N-SKEIANBN-MIXANBN"
+        Me.txtURKEIS.DataField = "=URKEI_N"
         Me.txtURKEIS.Height = 0.1574803!
         Me.txtURKEIS.Left = 5.157481!
         Me.txtURKEIS.Name = "txtURKEIS"

@@ -50,18 +50,8 @@ Public Class frmH0501MT印刷Test
         Return dtb
     End Function
 
-    <Theory>
-    <InlineData(0, "売上伝票", 1, True)>
-    <InlineData(1, "上記正に領収いたしました", 1, True)>
-    <InlineData(3, "請求書(控)", 3, True)>
-    <InlineData(4, "納品書", 1, False)>
-    <InlineData(5, "売上伝票", 1, False)>
-    <InlineData(6, "入力担当", 3, False)>
-    <InlineData(7, "税込対象額", 3, False)>
-    Public Sub 印刷_待ちの伝票を様式の帳票でプレビューし印刷して印刷済にする(intMode As Integer, strText As String, intPages As Integer, blnLandscape As Boolean)
-        TestForm.Messages(Sub() TestForm.Key(frm, 15), DialogResult.Yes)        ' only this slip waits
-        gintPrintMode = intMode
-        subSave(610 + intMode)
+    ''' <summary>F9: previews the waiting slips in the print mode and prints them from the preview.</summary>
+    Private Function fncPrint(intMode As Integer) As GrapeCity.ActiveReports.Viewer.Win.Viewer
         Dim frmView As frmViewH0501 = Nothing
         Dim viewer As GrapeCity.ActiveReports.Viewer.Win.Viewer = Nothing
         TestForm.Dialog(Of frmViewH0501)(Sub() TestForm.Key(frm, 9),
@@ -75,6 +65,22 @@ Public Class frmH0501MT印刷Test
                     End Sub)
             End Sub)
         frmView.Dispose()                                    ' the next preview is built for its own mode
+        Return viewer
+    End Function
+
+    <Theory>
+    <InlineData(0, "売上伝票", 1, True)>
+    <InlineData(1, "上記正に領収いたしました", 1, True)>
+    <InlineData(3, "請求書(控)", 3, True)>
+    <InlineData(4, "納品書", 1, False)>
+    <InlineData(5, "売上伝票", 1, False)>
+    <InlineData(6, "入力担当", 3, False)>
+    <InlineData(7, "税込対象額", 3, False)>
+    Public Sub 印刷_待ちの伝票を様式の帳票でプレビューし印刷して印刷済にする(intMode As Integer, strText As String, intPages As Integer, blnLandscape As Boolean)
+        TestForm.Messages(Sub() TestForm.Key(frm, 15), DialogResult.Yes)        ' only this slip waits
+        gintPrintMode = intMode
+        subSave(610 + intMode)
+        Dim viewer = fncPrint(intMode)
 
         Assert.Equal(intPages, viewer.Document.Pages.Count)
         Assert.Equal(blnLandscape, viewer.Document.Printer.Landscape)
@@ -82,6 +88,25 @@ Public Class frmH0501MT印刷Test
         Assert.Contains(strText, strPrinted)                 ' the layout
         Assert.Contains((610 + intMode).ToString(), strPrinted)
         Assert.False(fncWaiting(610 + intMode))
+    End Sub
+
+    <Theory>
+    <InlineData(4)>
+    <InlineData(0)>
+    Public Sub 印刷_小計値引の伝票は明細を按分後の金額で印字する(intMode As Integer)
+        TestForm.Messages(Sub() TestForm.Key(frm, 15), DialogResult.Yes)        ' only this slip waits
+        gintPrintMode = intMode
+        frm.chkPrint.Checked = True
+        TestForm.Header(frm, 1, 1, 1002, Today.ToString("yyyyMMdd"), 620 + intMode)
+        TestForm.Cell(frm, 0, "JAN", "4901234567931")      ' 300
+        TestForm.Cell(frm, 1, "JAN", "4901234567917")      ' 150
+        frm.txt小計値引.Text = "90"                          ' shares 60 and 30
+        TestForm.Run(frm, "txt小計値引_LostFocus", frm.txt小計値引, EventArgs.Empty)
+        TestForm.Key(frm, 12)
+        fncPrint(intMode)
+
+        ' 240 and 120, name, quantity, unit price and amount: the slip's 360 before tax
+        Assert.Matches("洗剤1個?240240ノート1冊?120120", Regex.Replace(fncPrintedText(), "\s", ""))
     End Sub
 
     <Fact>
