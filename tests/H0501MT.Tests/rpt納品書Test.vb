@@ -8,14 +8,14 @@ Public Class rpt納品書Test
         Assert.Equal("", fncInitDB())
         subMF_Index_Get_TANI(Nothing)
         Dim dtb As New DataTable
-        For Each strCol In {"DENP", "FLG_NM", "KOSU", "TANI", "URKIN_N", "URKEI_N", "SKEIANBN", "MIXANBN", "DDATE", "TURIAGE", "TAX", "UTIZEI"}
+        For Each strCol In {"DENP", "FLG_NM", "KOSU", "TANI", "URKIN_N", "URKEI_N", "DDATE", "TURIAGE", "TAX", "UTIZEI"}
             dtb.Columns.Add(strCol, GetType(Decimal))
         Next
         For Each strCol In {"BUMON_NM", "JAN_NM", "MEMO1"}
             dtb.Columns.Add(strCol, GetType(String))
         Next
         For i = 1 To 15                                    ' slip 1: 12 lines, slip 2: 3 lines
-            dtb.Rows.Add(If(i <= 12, 1, 2), 1, 1, 3, 100, 100, 0, 0, 20261201, 1000, 0, 0, "", "ノート", "")
+            dtb.Rows.Add(If(i <= 12, 1, 2), 1, 1, 3, 100, 100, 20261201, 1000, 0, 0, "", "ノート", "")
         Next
         gdtbPrint = dtb
         Try
